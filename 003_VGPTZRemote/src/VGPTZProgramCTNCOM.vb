@@ -1,0 +1,125 @@
+Imports PTZ
+''' <summary>
+''' Dialog for driving a camera's on-screen menu. Every button sends its command through
+''' Caller.SendCommand for camera nCamera, so the opener must set Caller and nCamera before showing
+''' the form.
+''' </summary>
+Public Class VGPTZProgramCTNCOM
+    Inherits System.Windows.Forms.Form
+    Dim helpfile As String = "VGPTZREMOTE.CHM"
+    Dim strHelpTopicID As String = "1110"
+    Public objCams As PTZ.PTZCameras
+    Public Caller As VGPTZRemote
+    ''' <summary>
+    ''' Stays -1 until the opener picks a camera, and is passed unchanged with every command.
+    ''' </summary>
+    Public nCamera As Integer = -1
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Caller must be assigned before the form loads, or this line throws. objCams is taken from
+    ''' the main window rather than created here.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        objCams = Caller.objCams
+    End Sub
+
+    Private Sub btn_Up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Up.Click
+        ' The cursor keys use codes 20 to 23 for up, down, left and right, each with an empty
+        ' argument.
+        Caller.SendCommand(nCamera, 20, "")
+    End Sub
+
+    Private Sub btn_Down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Down.Click
+        Caller.SendCommand(nCamera, 21, "")
+    End Sub
+
+    Private Sub btn_Left_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Left.Click
+        Caller.SendCommand(nCamera, 22, "")
+    End Sub
+
+    Private Sub btn_Right_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Right.Click
+        Caller.SendCommand(nCamera, 23, "")
+    End Sub
+
+    ''' <summary>
+    ''' All ten digit keys send code 28 with the digit as the argument. The letters on the captions
+    ''' are never sent.
+    ''' </summary>
+    Private Sub btn_Num1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num1.Click
+        Caller.SendCommand(nCamera, 28, "1")
+    End Sub
+
+    Private Sub btn_Num2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num2.Click
+        Caller.SendCommand(nCamera, 28, "2")
+    End Sub
+
+    Private Sub btn_Num3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num3.Click
+        Caller.SendCommand(nCamera, 28, "3")
+    End Sub
+
+    Private Sub btn_Num4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num4.Click
+        Caller.SendCommand(nCamera, 28, "4")
+    End Sub
+
+    Private Sub btn_Num5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num5.Click
+        Caller.SendCommand(nCamera, 28, "5")
+    End Sub
+
+    Private Sub btn_Num6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num6.Click
+        Caller.SendCommand(nCamera, 28, "6")
+    End Sub
+
+    Private Sub btn_Num7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num7.Click
+        Caller.SendCommand(nCamera, 28, "7")
+    End Sub
+
+    Private Sub btn_Num8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num8.Click
+        Caller.SendCommand(nCamera, 28, "8")
+    End Sub
+
+    Private Sub btn_Num9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num9.Click
+        Caller.SendCommand(nCamera, 28, "9")
+    End Sub
+
+    Private Sub btn_Escape_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Escape.Click
+        Caller.SendCommand(nCamera, 27, "")
+    End Sub
+
+    Private Sub btn_Num0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num0.Click
+        Caller.SendCommand(nCamera, 28, "0")
+    End Sub
+
+    Private Sub btn_Enter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Enter.Click
+        Caller.SendCommand(nCamera, 26, "")
+    End Sub
+
+    Private Sub btn_SetPattern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Caller.SendCommand(nCamera, 12, "")
+    End Sub
+
+    Private Sub btn_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Menu.Click
+        Caller.SendCommand(nCamera, 24, "")
+    End Sub
+
+    Private Sub btn_Done_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Done.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btn_Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stop.Click
+        ' Stop sends code 0 with an empty argument.
+        Caller.SendCommand(nCamera, 0, "")
+    End Sub
+
+    Private Sub btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Help.Click
+        Dim showtopic As HelpNavigator = HelpNavigator.TableOfContents
+        Help.ShowHelp(Me, helpfile, showtopic, strHelpTopicID)
+    End Sub
+
+End Class
