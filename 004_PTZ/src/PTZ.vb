@@ -43,6 +43,15 @@ Public Module PTZ
     Public bLogPatrolPresets As Boolean = False
 
     ''' <summary>
+    ''' The protocol codes of PTZConstants, by name.
+    ''' </summary>
+    Public Enum Protocol
+        Pelco_P = PTZConstants.PROTOCOLPELCOP
+        Pelco_D = PTZConstants.PROTOCOLPELCOD
+        PSD = PTZConstants.PROTOCOLCTNCOM
+    End Enum
+
+    ''' <summary>
     ''' In a Module this Sub New acts as a shared constructor. It runs once, on first access to any
     ''' PTZ member, and that first access is what starts the queue timer.
     ''' </summary>
@@ -99,7 +108,7 @@ Public Module PTZ
         ' Counts the Sunday-started week boundaries crossed since 1 January, plus 1, so the first
         ' week is 1. "1/1/" reads as 1 January under both day-first and month-first culture
         ' settings.
-        Dim strReadWeek As String = CStr((DateDiff(DateInterval.WeekOfYear, CDate("1/1/" & dateNow.Year), dateNow, FirstDayOfWeek.Sunday, 1) + 1))
+        Dim strReadWeek As String = CStr((DateDiff(DateInterval.WeekOfYear, CDate("1/1/" & dateNow.Year), dateNow, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1))
         If Len(strReadWeek) = 1 Then
             strReadWeek = "0" + strReadWeek
         End If

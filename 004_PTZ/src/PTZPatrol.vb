@@ -126,13 +126,13 @@ Public Class PTZPatrol
 
         Select Case nSpeed
             Case 0
-                nResult = Pelco.P.LensSpeed._1
+                nResult = Pelco.P.LensSpeed.Low
             Case 1
-                nResult = Pelco.P.LensSpeed._32
+                nResult = Pelco.P.LensSpeed.Medium
             Case 2
-                nResult = Pelco.P.LensSpeed._60
+                nResult = Pelco.P.LensSpeed.High
             Case 3
-                nResult = Pelco.P.LensSpeed._64
+                nResult = Pelco.P.LensSpeed.Manual
         End Select
         Return nResult
     End Function
@@ -476,7 +476,7 @@ Public Class PTZPatrol
             ElseIf CosC < -1 Then
                 D = pi
             Else
-                D = Math.Atan(Math.Sqrt(1 - CosC * CosC) / CosC)
+                D = Math.Acos(CosC)
             End If
             E = GetRange(UTSunRiseSet - (HourAngle + longitude + SunRiseSet * D))
         Loop

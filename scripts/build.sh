@@ -1,0 +1,8 @@
+#!/usr/bin/env bash
+# Builds every part and its tests (net48, run under Mono); outputs go to each project's bin/.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+for project in \
+    004_PTZ/src/PTZ.vbproj 004_PTZ/tests/PTZ.Tests.vbproj; do
+    dotnet build -nologo -v quiet "$project"
+done
