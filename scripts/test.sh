@@ -1,7 +1,16 @@
 #!/usr/bin/env bash
-# Builds everything, then runs every part's tests under Mono; exits non-zero when one fails.
+# Builds everything, starts the server the README's way in a new working folder, then runs every
+# part's tests under Mono; exits non-zero when one fails.
 set -euo pipefail
 cd "$(dirname "$0")/.."
 bash scripts/build.sh
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-mono "$runner" 004_PTZ/tests/bin/Debug/net48/PTZ.Tests.dll -noshadow
+run_tests() { mono "$runner" "$1" -noshadow; }
+
+run_tests 004_PTZ/tests/bin/Debug/net48/PTZ.Tests.dll
+
+export PTZ_SERVER_DIR=$PWD/run/test-server
+rm -rf "$PTZ_SERVER_DIR"
+trap 'bash scripts/server.sh stop' EXIT
+bash scripts/server.sh
+run_tests 002_WELLEFEN/tests/bin/Debug/net48/WELLEFEN.Tests.dll

@@ -190,7 +190,7 @@ Public Class [Global]
                                     End If
                                 End If
 
-                                oCams.Item(i).SendCommand(PTZ.PTZCommand.PATROL, ptzPatrol.GetCommandString(), False)
+                                oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, ptzPatrol.GetCommandString(), False)
                                 ' Clearing bHomed lets the home action fire again later. Clearing
                                 ' bCommand stops the delay from gating the schedule.
                                 oCams.Item(i).bHomed = False
@@ -202,20 +202,18 @@ Public Class [Global]
                     ElseIf CType(oCams.Item(i), PTZ.PTZCamera).bAutoHomeEnable Then
                         If Not CType(oCams.Item(i), PTZ.PTZCamera).bHomed And CType(oCams.Item(i), PTZ.PTZCamera).nIdleSecs >= CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeDelay Then
                             Select Case CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeAction
-                                Case PTZ.AutoHomeAction.AUTOHOME_PRESET
+                                Case PTZ.PTZConstants.PTZAUTOHOMEPRESET
                                     If PTZ.PTZ.bLogAutoHome Then
                                         PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome Call Preset-" & CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters, False)
                                     End If
-                                    oCams.Item(i).SendCommand(PTZ.PTZCommand.PATROL, CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters, False)
-                                Case PTZ.AutoHomeAction.AUTOHOME_PATTERN
+                                    oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters, False)
+                                Case PTZ.PTZConstants.PTZAUTOHOMEPATTERN
                                     If PTZ.PTZ.bLogAutoHome Then
                                         PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome Run Pattern", False)
                                     End If
-                                    oCams.Item(i).SendCommand(PTZ.PTZCommand.PATTERNGO, "", False)
-                                Case PTZ.AutoHomeAction.AUTOHOME_PATROL
-                                    Dim strPatrolFilter As String
+                                    oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZRUNPATTERN, "", False)
+                                Case PTZ.PTZConstants.PTZAUTOHOMEPATROL
                                     strPatrolFilter = CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters
-                                    Dim nIndex As Integer
                                     nIndex = oPatrols.FindPatrolByPatrolNameandCameraNumber(strPatrolFilter, i + 1)
                                     If nIndex > -1 Then
                                         Dim ptzPatrol As PTZ.PTZPatrol
@@ -224,7 +222,7 @@ Public Class [Global]
                                             If PTZ.PTZ.bLogAutoHome Then
                                                 PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome-" & ptzPatrol.GetCommandDescriptionString(), False)
                                             End If
-                                            oCams.Item(i).SendCommand(PTZ.PTZCommand.PATROL, ptzPatrol.GetCommandString(), False)
+                                            oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, ptzPatrol.GetCommandString(), False)
                                         End If
                                     End If
 
@@ -238,11 +236,9 @@ Public Class [Global]
 
                         ElseIf CType(oCams.Item(i), PTZ.PTZCamera).bHomed Then
                             Select Case CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeAction
-                                Case PTZ.AutoHomeAction.AUTOHOME_PATROL
-                                    Dim strPatrolFilter As String
+                                Case PTZ.PTZConstants.PTZAUTOHOMEPATROL
                                     'Find the patrol that contains the given camera number.
                                     strPatrolFilter = CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters
-                                    Dim nIndex As Integer
                                     nIndex = oPatrols.FindPatrolByPatrolNameandCameraNumber(strPatrolFilter, i + 1)
                                     If nIndex > -1 Then
                                         Dim ptzPatrol As PTZ.PTZPatrol
@@ -252,7 +248,7 @@ Public Class [Global]
                                             If PTZ.PTZ.bLogPatrolPresets Then
                                                 PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome-" & ptzPatrol.GetCommandDescriptionString(), False)
                                             End If
-                                            oCams.Item(i).SendCommand(PTZ.PTZCommand.PATROL, ptzPatrol.GetCommandString(), False)
+                                            oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, ptzPatrol.GetCommandString(), False)
                                         End If
                                     End If
                             End Select

@@ -3,7 +3,7 @@ Imports PTZ
 Imports System.IO
 Imports System.Xml.Serialization
 
-<WebService(Namespace:="http://ptzcontrol.example/", Name:="VGPTZService")> _
+<WebService(Namespace:="http://garranix.com/", Name:="VGPTZService")> _
 Public Class Service1
     Inherits System.Web.Services.WebService
 
@@ -143,6 +143,7 @@ Public Class Service1
                 objPTZ.nParity = objXMLPTZs.arrPTZs(y).nParity
                 objPTZ.nStopBits = objXMLPTZs.arrPTZs(y).nStopBits
                 objPTZ.GetPresetsFromPresetString(objXMLPTZs.arrPTZs(y).strPresets)
+                objPTZs.AddCamera(objPTZ)
             Next y
         End If
 
