@@ -50,6 +50,53 @@ Public Module Server
         Return BitConverter.ToString(File.ReadAllBytes(strFile))
     End Function
 
+
+    ''' <summary>
+    ''' Sets one camera (a Pelco-D camera at address 1 on port nPort) through SetPTZ, and empties its
+    ''' port file.
+    ''' </summary>
+    Public Sub SetCamera(ByVal nCamera As Integer, ByVal nPort As Integer, ByVal bActive As Boolean, ByVal bAutoHome As Boolean, Optional ByVal nAction As Integer = 0, Optional ByVal strParameters As String = "", Optional ByVal nDelay As Integer = 30)
+        Dim oCam As com.garranix.TSSXMLPTZ = Service.GetPTZs("", "").PTZs(nCamera)
+        oCam.DeviceID = 1
+        oCam.DeviceProtocol = 2
+        oCam.ComPort = nPort
+        oCam.Active = bActive
+        oCam.AutoHomeEnable = bAutoHome
+        oCam.AutoHomeAction = nAction
+        oCam.AutoHomeParameters = strParameters
+        oCam.AutoHomeDelay = nDelay
+        Service.SetPTZ(nCamera, oCam)
+        ClearPort(nPort)
+    End Sub
+
+    ''' <summary>
+    ''' A patrol for camera number strCamera whose presets are given as name;number;dwell;speed.
+    ''' </summary>
+    Public Function NewPatrol(ByVal strCamera As String, ByVal strName As String, ByVal strPresets As String) As com.garranix.TSSXMLPTZPatrol
+        Dim oPatrol As New com.garranix.TSSXMLPTZPatrol
+        oPatrol.Camera = strCamera
+        oPatrol.Name = strName
+        oPatrol.EnableDays = 127
+        oPatrol.ActiveFixed = True
+        oPatrol.InactiveFixed = True
+        oPatrol.Presets = strCamera & "|" & strName & "||False|True|30|" & strPresets
+        Return oPatrol
+    End Function
+
+    Public Sub SetPatrols(ByVal ParamArray arrPatrols() As com.garranix.TSSXMLPTZPatrol)
+        Dim oPatrols As New com.garranix.TSSXMLPTZPatrols
+        oPatrols.PTZPatrols = arrPatrols
+        oPatrols.Count = arrPatrols.Length
+        Service.SetPTZPatrols(oPatrols)
+    End Sub
+
+    ''' <summary>
+    ''' The Pelco-D frame that calls a preset on address 1.
+    ''' </summary>
+    Public Function CallPreset(ByVal nPreset As Integer) As String
+        Return BitConverter.ToString(New Byte() {&HFF, 1, 0, 7, 0, CByte(nPreset), CByte(8 + nPreset)})
+    End Function
+
     ''' <summary>
     ''' Every log file of the server's working folder, joined.
     ''' </summary>
