@@ -4,6 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 for project in \
     004_PTZ/src/PTZ.vbproj 004_PTZ/tests/PTZ.Tests.vbproj \
-    002_WELLEFEN/src/WELLEFEN.vbproj 002_WELLEFEN/tests/WELLEFEN.Tests.vbproj; do
+    002_WELLEFEN/src/WELLEFEN.vbproj 002_WELLEFEN/tests/WELLEFEN.Tests.vbproj \
+    003_VGPTZRemote/src/VGPTZRemote.vbproj 003_VGPTZRemote/tests/VGPTZRemote.Tests.vbproj; do
     dotnet build -nologo -v quiet "$project"
 done

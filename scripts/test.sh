@@ -5,12 +5,20 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 bash scripts/build.sh
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-run_tests() { mono "$runner" "$1" -noshadow; }
+run_tests() { mono "$runner" "$1" -noshadow -noappdomain; }
 
 run_tests 004_PTZ/tests/bin/Debug/net48/PTZ.Tests.dll
 
 export PTZ_SERVER_DIR=$PWD/run/test-server
+bash scripts/server.sh stop
 rm -rf "$PTZ_SERVER_DIR"
 trap 'bash scripts/server.sh stop' EXIT
 bash scripts/server.sh
 run_tests 002_WELLEFEN/tests/bin/Debug/net48/WELLEFEN.Tests.dll
+
+# The remote's windows need a display: Xvfb on :77 where there is none.
+if [ -z "${DISPLAY:-}" ]; then
+    export DISPLAY=:77
+    [ -e /tmp/.X11-unix/X77 ] || { (Xvfb :77 -screen 0 1024x768x24 >/dev/null 2>&1 &); sleep 1; }
+fi
+run_tests 003_VGPTZRemote/tests/bin/Debug/net48/VGPTZRemote.Tests.dll

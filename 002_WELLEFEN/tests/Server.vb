@@ -19,7 +19,7 @@ Public Module Server
     ''' Stops the server and starts it again in the same folder.
     ''' </summary>
     Public Sub Restart()
-        Dim strScript As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../scripts/server.sh")
+        Dim strScript As String = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "../../../../../scripts/server.sh")
         For Each strAction As String In {"stop", "start"}
             Dim oStart As New ProcessStartInfo("bash", """" & strScript & """ " & strAction)
             oStart.UseShellExecute = False

@@ -58,7 +58,7 @@ Public Class VGPTZAutoHome
         End If
 
         Select Case Me.objCam.nAutoHomeAction
-            Case PTZAutoHomeAction.PTZ_AH_GOTO_PRESET       '=1    ' go to preset 
+            Case PTZConstants.PTZAUTOHOMEPRESET       '=1    ' go to preset 
                 Me.rb_GoPreset.Checked = True
                 'SELECT PRESETNAME IN COMBO BOX BASED ON INFO IN AUTO HOME PARAMETERS.
                 For i = 0 To Me.dm_Presets.Items.Count - 1
@@ -68,12 +68,12 @@ Public Class VGPTZAutoHome
                         Exit For
                     End If
                 Next i
-            Case PTZAutoHomeAction.PTZ_AH_START_PATTERN     '=2    ' start pattern 
+            Case PTZConstants.PTZAUTOHOMEPATTERN     '=2    ' start pattern 
                 Me.rb_GoPattern.Checked = True
                 ' This clears the camera's stored parameters at load time, so the change holds
                 ' even if the dialog is cancelled.
                 Me.objCam.strAutoHomeParameters = ""
-            Case PTZAutoHomeAction.PTZ_AH_START_PATROL      '=3    ' start patrol 
+            Case PTZConstants.PTZAUTOHOMEPATROL      '=3    ' start patrol 
                 Me.rb_GoPatrol.Checked = True
                 'SELECT PATROL NAME IN COMBO BOX BASED ON INFO IN AUTO HOME PARAMETERS.
                 If Len(Me.objCam.strAutoHomeParameters) > 0 And HasPatrolName(Me.objCam.strAutoHomeParameters) Then
@@ -83,7 +83,7 @@ Public Class VGPTZAutoHome
                 Else
                     Me.dm_Patrols.Text = ""
                 End If
-            Case PTZAutoHomeAction.PTZ_AH_START_ACTIVE_PATROL '=4  ' start most recently active patrol 
+            Case PTZConstants.PTZAUTOHOMEACTIVEPATROL '=4  ' start most recently active patrol 
                 Me.rb_GoActivePatrol.Checked = True
         End Select
     End Sub
@@ -145,7 +145,7 @@ Public Class VGPTZAutoHome
         ' CInt needs the box to hold a number.
         Me.objCam.nAutoHomeDelay = CInt(Me.txt_AutoHomeDelay.Text)
         If Me.rb_GoPreset.Checked = True Then
-            Me.objCam.nAutoHomeAction = PTZAutoHomeAction.PTZ_AH_GOTO_PRESET
+            Me.objCam.nAutoHomeAction = PTZConstants.PTZAUTOHOMEPRESET
             Dim nPresetID As Integer
             'DETERMINE PRESETNAME BASED ON INFO IN COMBO BOX.
             nPresetID = Me.objCam.FindPresetbyPresetName(Me.dm_Presets.Text)
@@ -157,15 +157,15 @@ Public Class VGPTZAutoHome
             End If
 
         ElseIf Me.rb_GoPattern.Checked = True Then
-            Me.objCam.nAutoHomeAction = PTZAutoHomeAction.PTZ_AH_START_PATTERN
+            Me.objCam.nAutoHomeAction = PTZConstants.PTZAUTOHOMEPATTERN
             Me.objCam.strAutoHomeParameters = ""
 
         ElseIf Me.rb_GoPatrol.Checked = True Then
-            Me.objCam.nAutoHomeAction = PTZAutoHomeAction.PTZ_AH_START_PATROL
+            Me.objCam.nAutoHomeAction = PTZConstants.PTZAUTOHOMEPATROL
             'DETERMINE PATROLNAME BASED ON INFO IN COMBO BOX.
             Me.objCam.strAutoHomeParameters = Me.dm_Patrols.Text
         ElseIf Me.rb_GoActivePatrol.Checked = True Then
-            Me.objCam.nAutoHomeAction = PTZAutoHomeAction.PTZ_AH_START_ACTIVE_PATROL
+            Me.objCam.nAutoHomeAction = PTZConstants.PTZAUTOHOMEACTIVEPATROL
             Me.objCam.strAutoHomeParameters = ""
 
         End If
