@@ -75,6 +75,7 @@ Public Class VGPTZRemote
             Exit Sub
         End If
         UpdateCameras()
+        ApplyPrivileges()
         MyBase.OnLoad(e)
     End Sub
 
@@ -97,6 +98,155 @@ Public Class VGPTZRemote
             End If
         Next
         If lb_Cameras.Items.Count > 0 Then lb_Cameras.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Enables the controls that the logged-in user's privileges allow: operate camera for the
+    ''' command buttons and calling presets, add/edit camera for setting and clearing presets and the
+    ''' camera dialogs, edit users for the users dialog, com settings for the settings dialog.
+    ''' </summary>
+    Private Sub ApplyPrivileges()
+        Dim strPrivileges() As String = Split(objUsers(nUser).strPrivileges, ",")
+        Dim bOperate As Boolean = Array.IndexOf(strPrivileges, CStr(PTZConstants.PTZPRVOPERATECAMERA)) > -1
+        Dim bCamera As Boolean = Array.IndexOf(strPrivileges, CStr(PTZConstants.PTZPRVADDCAMERA)) > -1
+        For Each oControl As Control In Controls
+            If TypeOf oControl Is Button AndAlso oControl.Tag IsNot Nothing Then oControl.Enabled = bOperate
+        Next
+        btn_CallPreset.Enabled = bOperate
+        btn_SetPreset.Enabled = bCamera
+        btn_ClearPreset.Enabled = bCamera
+        btn_Patrols.Enabled = bCamera
+        btn_AutoHome.Enabled = bCamera
+        btn_Program.Enabled = bCamera
+        btn_Users.Enabled = Array.IndexOf(strPrivileges, CStr(PTZConstants.PTZPRVEDITUSERS)) > -1
+        btn_Settings.Enabled = Array.IndexOf(strPrivileges, CStr(PTZConstants.PTZPRVCOMSETTINGS)) > -1
+    End Sub
+
+    ''' <summary>
+    ''' The server index of the selected camera, or -1.
+    ''' </summary>
+    Private Function SelectedCamera() As Integer
+        If lb_Cameras.SelectedItem Is Nothing Then Return -1
+        Return CInt(CType(lb_Cameras.SelectedItem, LBItem).strKey)
+    End Function
+
+    ''' <summary>
+    ''' Commands 0 to 14; each button's Tag holds its command number. Pan and tilt send the speed,
+    ''' zoom the lens speed.
+    ''' </summary>
+    Private Sub btn_Command_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stop.Click, btn_PanLeft.Click, btn_PanRight.Click, btn_TiltUp.Click, btn_TiltDown.Click, btn_ZoomIn.Click, btn_ZoomOut.Click, btn_IrisOpen.Click, btn_IrisClose.Click, btn_FocusNear.Click, btn_FocusFar.Click, btn_Flip.Click, btn_StartPattern.Click, btn_StopPattern.Click, btn_RunPattern.Click
+        Dim nCamera As Integer = SelectedCamera()
+        If nCamera = -1 Then Exit Sub
+        Dim nCommand As Integer = CInt(CType(sender, Button).Tag)
+        Dim strParms As String = ""
+        Select Case nCommand
+            Case PTZConstants.PTZPANLEFT To PTZConstants.PTZTILTDOWN
+                strParms = CStr(nud_Speed.Value)
+            Case PTZConstants.PTZZOOMIN, PTZConstants.PTZZOOMOUT
+                strParms = CStr(nud_LensSpeed.Value)
+        End Select
+        SendCommand(nCamera, nCommand, strParms)
+    End Sub
+
+    Private Sub btn_SetPreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_SetPreset.Click
+        Dim nCamera As Integer = SelectedCamera()
+        If nCamera = -1 Then Exit Sub
+        If Len(Trim(txt_PresetName.Text)) = 0 Then
+            MessageBox.Show("Preset Name cannot be blank", "Preset Name Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        If SendCommand(nCamera, PTZConstants.PTZSETPRESET, CStr(nud_PresetNumber.Value)) Then
+            objCams(nCamera).SetPreset(CInt(nud_PresetNumber.Value), Trim(txt_PresetName.Text))
+            SetPTZ(nCamera)
+        End If
+    End Sub
+
+    Private Sub btn_CallPreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CallPreset.Click
+        Dim nCamera As Integer = SelectedCamera()
+        If nCamera = -1 Then Exit Sub
+        SendCommand(nCamera, PTZConstants.PTZCALLPRESET, CStr(nud_PresetNumber.Value))
+    End Sub
+
+    Private Sub btn_ClearPreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ClearPreset.Click
+        Dim nCamera As Integer = SelectedCamera()
+        If nCamera = -1 Then Exit Sub
+        If SendCommand(nCamera, PTZConstants.PTZCLEARPRESET, CStr(nud_PresetNumber.Value)) Then
+            objCams(nCamera).ClearPreset(CInt(nud_PresetNumber.Value))
+            SetPTZ(nCamera)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' On OK the edited settings go to the server.
+    ''' </summary>
+    Private Sub btn_Settings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Settings.Click
+        Dim dlgSettings As New VGPTZRemoteSettings
+        dlgSettings.Caller = Me
+        If dlgSettings.ShowDialog() = DialogResult.OK Then SetComSettings()
+        dlgSettings.Dispose()
+    End Sub
+
+    Private Sub btn_Users_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Users.Click
+        Dim dlgUsers As New VGPTZUsers
+        dlgUsers.Caller = Me
+        dlgUsers.ShowDialog()
+        dlgUsers.Dispose()
+    End Sub
+
+    Private Sub btn_Patrols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Patrols.Click
+        Dim dlgPatrols As New VGPTZPatrols
+        dlgPatrols.Caller = Me
+        dlgPatrols.nCamera = SelectedCamera()
+        dlgPatrols.ShowDialog()
+        dlgPatrols.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' On OK the camera, with its new auto-home settings, is stored on the server.
+    ''' </summary>
+    Private Sub btn_AutoHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_AutoHome.Click
+        Dim nCamera As Integer = SelectedCamera()
+        If nCamera = -1 Then Exit Sub
+        Dim dlgAutoHome As New VGPTZAutoHome
+        dlgAutoHome.Caller = Me
+        dlgAutoHome.nCamera = nCamera
+        dlgAutoHome.objCam = objCams(nCamera)
+        If dlgAutoHome.ShowDialog() = DialogResult.OK Then SetPTZ(nCamera)
+        dlgAutoHome.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the program dialog of the selected camera's protocol.
+    ''' </summary>
+    Private Sub btn_Program_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Program.Click
+        Dim nCamera As Integer = SelectedCamera()
+        If nCamera = -1 Then Exit Sub
+        Select Case objCams(nCamera).nDeviceProtocol
+            Case PTZConstants.PROTOCOLPELCOP
+                Dim dlgProgram As New VGPTZProgramPelcoP
+                dlgProgram.Caller = Me
+                dlgProgram.nCamera = nCamera
+                dlgProgram.ShowDialog()
+                dlgProgram.Dispose()
+            Case PTZConstants.PROTOCOLPELCOD
+                Dim dlgProgram As New VGPTZProgramPelcoD
+                dlgProgram.Caller = Me
+                dlgProgram.nCamera = nCamera
+                dlgProgram.ShowDialog()
+                dlgProgram.Dispose()
+            Case PTZConstants.PROTOCOLCTNCOM
+                Dim dlgProgram As New VGPTZProgramCTNCOM
+                dlgProgram.Caller = Me
+                dlgProgram.nCamera = nCamera
+                dlgProgram.ShowDialog()
+                dlgProgram.Dispose()
+        End Select
+    End Sub
+
+    Private Sub btn_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_About.Click
+        Dim dlgAbout As New AboutGarraNix
+        dlgAbout.ShowDialog()
+        dlgAbout.Dispose()
     End Sub
 
     Private Function GetService() As com.garranix.VGPTZService
@@ -244,6 +394,68 @@ Public Class VGPTZRemote
             objPatrols.AddPatrol(objPatrol)
         Next
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Stores camera nCamera (its index on the server) on the server.
+    ''' </summary>
+    Public Function SetPTZ(ByVal nCamera As Integer) As Boolean
+        Dim objCam As PTZCamera = objCams(nCamera)
+        Dim objPTZ As New com.garranix.TSSXMLPTZ
+        objPTZ.DeviceID = objCam.strDeviceID
+        objPTZ.DeviceProtocol = objCam.nDeviceProtocol
+        objPTZ.Name = objCam.strName
+        objPTZ.Description = objCam.strDescription
+        objPTZ.Active = objCam.bActive
+        objPTZ.SendStop = objCam.bSendStop
+        objPTZ.AutoHomeEnable = objCam.bAutoHomeEnable
+        objPTZ.AutoHomeDelay = objCam.nAutoHomeDelay
+        objPTZ.AutoHomeAction = objCam.nAutoHomeAction
+        objPTZ.AutoHomeParameters = objCam.strAutoHomeParameters
+        objPTZ.Locked = objCam.bLocked
+        objPTZ.ComPort = objCam.nComPort
+        objPTZ.BaudRate = objCam.nBaudRate
+        objPTZ.DataBits = objCam.nDataBits
+        objPTZ.Parity = objCam.nParity
+        objPTZ.StopBits = objCam.nStopBits
+        objPTZ.Presets = objCam.GetPresetStringFromPresets
+        Try
+            Return GetService().SetPTZ(nCamera, objPTZ)
+        Catch ex As Exception
+            MessageBox.Show("Error updating Camera on PTZ Pro Server", "PTZ Camera Update Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sends the general settings held here to the server.
+    ''' </summary>
+    Public Function SetComSettings() As Boolean
+        Dim objCom As New com.garranix.VGPTZComSettings
+        objCom.Camera = -1
+        objCom.ServerName = strServerName
+        objCom.ServerDesc = strServerDesc
+        objCom.Port = nLocalComPort
+        objCom.BaudRate = nLocalBaudRate
+        objCom.DataBits = nLocalDataBits
+        objCom.Parity = nLocalParity
+        objCom.StopBits = nLocalStopBits
+        objCom.Location = strLocalLocation
+        objCom.Latitude = nLocalLatitude
+        objCom.Longitude = nLocalLongitude
+        objCom.Timezone = nLocalTimeZone
+        objCom.DaylightSavings = bLocalDaylightSavings
+        objCom.LogEnable = bLogEnable
+        objCom.LogRollover = strLogRollover
+        objCom.LogRemoteAccess = bLogRemoteAccess
+        objCom.LogAutoHome = bLogAutoHome
+        objCom.LogPatrolPresets = bLogPatrolPresets
+        Try
+            Return GetService().SetComSettings(objCom)
+        Catch ex As Exception
+            MessageBox.Show("Error updating General configuration on PTZ Pro Server", "PTZ Settings Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
     End Function
 
     ''' <summary>
