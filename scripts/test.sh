@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
-# Builds everything, starts the server the README's way in a new working folder, then runs every
-# part's tests under Mono; exits non-zero when one fails.
+# Builds everything, starts the server (in a new working folder) and the slider example the
+# README's way, then runs every part's tests under Mono; exits non-zero when one fails.
 set -euo pipefail
 cd "$(dirname "$0")/.."
 bash scripts/build.sh
@@ -12,7 +12,7 @@ run_tests 004_PTZ/tests/bin/Debug/net48/PTZ.Tests.dll
 export PTZ_SERVER_DIR=$PWD/run/test-server
 bash scripts/server.sh stop
 rm -rf "$PTZ_SERVER_DIR"
-trap 'bash scripts/server.sh stop' EXIT
+trap 'bash scripts/server.sh stop; bash scripts/slider.sh stop' EXIT
 bash scripts/server.sh
 run_tests 002_WELLEFEN/tests/bin/Debug/net48/WELLEFEN.Tests.dll
 
@@ -22,3 +22,7 @@ if [ -z "${DISPLAY:-}" ]; then
     [ -e /tmp/.X11-unix/X77 ] || { (Xvfb :77 -screen 0 1024x768x24 >/dev/null 2>&1 &); sleep 1; }
 fi
 run_tests 003_VGPTZRemote/tests/bin/Debug/net48/VGPTZRemote.Tests.dll
+
+bash scripts/slider.sh stop
+bash scripts/slider.sh
+run_tests 001_ASPSlider/tests/bin/Debug/net48/ASPSlider.Tests.dll
