@@ -52,8 +52,8 @@ Public Module Server
 
 
     ''' <summary>
-    ''' Sets one camera (a Pelco-D camera at address 1 on port nPort) through SetPTZ, and empties its
-    ''' port file.
+    ''' Empties the port file of nPort, then sets one camera (a Pelco-D camera at address 1 on that
+    ''' port) through SetPTZ.
     ''' </summary>
     Public Sub SetCamera(ByVal nCamera As Integer, ByVal nPort As Integer, ByVal bActive As Boolean, ByVal bAutoHome As Boolean, Optional ByVal nAction As Integer = 0, Optional ByVal strParameters As String = "", Optional ByVal nDelay As Integer = 30)
         Dim oCam As com.garranix.TSSXMLPTZ = Service.GetPTZs("", "").PTZs(nCamera)
@@ -65,8 +65,8 @@ Public Module Server
         oCam.AutoHomeAction = nAction
         oCam.AutoHomeParameters = strParameters
         oCam.AutoHomeDelay = nDelay
-        Service.SetPTZ(nCamera, oCam)
         ClearPort(nPort)
+        Service.SetPTZ(nCamera, oCam)
     End Sub
 
     ''' <summary>

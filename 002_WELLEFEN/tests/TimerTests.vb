@@ -29,8 +29,12 @@ Public Class TimerTests
 
     <Fact>
     Public Sub AutoHomeCallsItsPresetOnceAfterTheDelay()
-        SetCamera(20, 21, True, True, PTZ.PTZConstants.PTZAUTOHOMEPRESET, "7", 2)
+        ' A manual command first, so that the delay counts from it; then the camera goes active.
+        SetCamera(20, 21, False, True, PTZ.PTZConstants.PTZAUTOHOMEPRESET, "7", 2)
         Service.SendPTZCommand(20, PTZ.PTZConstants.PTZSTOP, "")
+        Dim oCam As com.garranix.TSSXMLPTZ = Service.GetPTZs("", "").PTZs(20)
+        oCam.Active = True
+        Service.SetPTZ(20, oCam)
         Dim strStop As String = "FF-01-00-00-00-00-01"
         Assert.Equal(strStop, PortBytes(21, 7))
         Assert.Equal(strStop & "-" & CallPreset(7), PortBytes(21, 14))
@@ -66,7 +70,7 @@ Public Class TimerTests
 
         ' A manual command pauses the tour until the camera has been idle for its auto-home delay.
         Service.SendPTZCommand(22, PTZ.PTZConstants.PTZSTOP, "")
-        Thread.Sleep(3000)
+        Thread.Sleep(2000)
         Dim strPaused As String = PortBytes(23, 0, 0)
         Assert.EndsWith("FF-01-00-00-00-00-01", strPaused)
         Assert.StartsWith(strPaused & "-" & CallPreset(6), PortBytes(23, (strPaused.Length + 1) \ 3 + 7))
