@@ -73,6 +73,20 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub ServerVersionsCompareAsNumbers()
+        Using oMain As New VGPTZRemote.VGPTZRemote
+            oMain.strServerMajorVersion = "1"
+            oMain.strServerMinorVersion = "9"
+            Assert.False(oMain.CheckServerVersion())
+            oMain.strServerMinorVersion = "16"
+            Assert.True(oMain.CheckServerVersion())
+            oMain.strServerMajorVersion = "2"
+            oMain.strServerMinorVersion = "0"
+            Assert.True(oMain.CheckServerVersion())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SettingsWrittenAtCloseAreReadAtNextStart()
         Dim strSettings As String = SettingsFile()
         Dim oFirst As New Remote
