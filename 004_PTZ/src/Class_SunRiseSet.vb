@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Sunrise and sunset for a place and a day, worked out by PTZPatrol.GetSunRiseSet. Longitude is
 ''' east-positive and TimeZone is whole hours from GMT; DaySavings adds one hour. Setting City to a
-''' name from m_Cities fills the place's latitude, longitude, time zone and daylight saving.
+''' name from m_Cities fills the place's latitude, longitude, time zone and whether daylight saving
+''' is in effect there on DateDay.
 ''' </summary>
 Public Class Class_SunRiseSet
 
@@ -94,12 +95,33 @@ Public Class Class_SunRiseSet
                     Latitude = oCity.nLatitude
                     Longitude = oCity.nLongitude
                     TimeZone = oCity.nTimeZone
-                    DaySavings = oCity.bDaySavings
+                    DaySavings = oCity.bDaySavings AndAlso DaySavingsInEffect(oCity)
                     Exit For
                 End If
             Next
         End Set
     End Property
+
+    ''' <summary>
+    ''' The rules of the table's cities that keep daylight saving: United States and Canada (zones
+    ''' west of GMT) from the second Sunday of March to the first Sunday of November, Sydney (south
+    ''' of the equator) from the first Sunday of October to the first Sunday of April, Europe from
+    ''' the last Sunday of March to the last Sunday of October.
+    ''' </summary>
+    Private Function DaySavingsInEffect(ByVal oCity As SunCity) As Boolean
+        Dim dDay As Date = DateDay.Date
+        If oCity.nTimeZone < 0 Then Return dDay >= SundayFrom(3, 8) AndAlso dDay < SundayFrom(11, 1)
+        If oCity.nLatitude < 0 Then Return dDay >= SundayFrom(10, 1) OrElse dDay < SundayFrom(4, 1)
+        Return dDay >= SundayFrom(3, 25) AndAlso dDay < SundayFrom(10, 25)
+    End Function
+
+    ''' <summary>
+    ''' The first Sunday on or after the given day of DateDay's year.
+    ''' </summary>
+    Private Function SundayFrom(ByVal nMonth As Integer, ByVal nDay As Integer) As Date
+        Dim dFrom As New Date(DateDay.Year, nMonth, nDay)
+        Return dFrom.AddDays((7 - dFrom.DayOfWeek) Mod 7)
+    End Function
 
     ''' <summary>
     ''' Sets Sunrise and Sunset to their local times on DateDay. Where GetSunRiseSet gives no time

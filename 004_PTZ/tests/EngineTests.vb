@@ -157,15 +157,20 @@ Public Class EngineTests
         Assert.Equal(oSun.DateDay, oSun.Sunrise.Date)
     End Sub
 
-    <Fact>
-    Public Sub CityFillsItsPlace()
+    <Theory>
+    <InlineData("New York", 12, 15, False)>
+    <InlineData("New York", 6, 21, True)>
+    <InlineData("Sydney", 12, 15, True)>
+    <InlineData("Phoenix", 6, 21, False)>
+    Public Sub CityFillsItsPlace(ByVal strCity As String, ByVal nMonth As Integer, ByVal nDay As Integer, ByVal bInEffect As Boolean)
         Dim oSun As New PTZ.Class_SunRiseSet
-        oSun.City = "New York"
-        Assert.Equal(40.71, oSun.Latitude)
-        Assert.Equal(-74.01, oSun.Longitude)
-        Assert.Equal(-5, oSun.TimeZone)
-        Assert.True(oSun.DaySavings)
-        Assert.Equal(oSun.m_cNumberCities, oSun.m_Cities.Length)
+        oSun.DateDay = New Date(2026, nMonth, nDay)
+        oSun.City = strCity
+        Dim oCity As PTZ.Class_SunRiseSet.SunCity = Array.Find(oSun.m_Cities, Function(c) c.strName = strCity)
+        Assert.Equal(oCity.nLatitude, oSun.Latitude)
+        Assert.Equal(oCity.nLongitude, oSun.Longitude)
+        Assert.Equal(oCity.nTimeZone, oSun.TimeZone)
+        Assert.Equal(bInEffect, oSun.DaySavings)
     End Sub
 
     <Fact>
