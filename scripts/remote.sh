@@ -5,10 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 exe=$PWD/003_VGPTZRemote/src/bin/Debug/net48/VGPTZRemote.exe
 [ -f "$exe" ] || bash scripts/build.sh
-if [ -z "${DISPLAY:-}" ]; then
-    export DISPLAY=:77
-    [ -e /tmp/.X11-unix/X77 ] || { (Xvfb :77 -screen 0 1024x768x24 >/dev/null 2>&1 &); sleep 1; }
-fi
+source scripts/display.sh
 work=${PTZ_REMOTE_DIR:-run/remote}
 mkdir -p "$work"
 cd "$work"

@@ -17,10 +17,7 @@ bash scripts/server.sh
 run_tests 002_WELLEFEN/tests/bin/Debug/net48/WELLEFEN.Tests.dll
 
 # The remote's windows need a display: Xvfb on :77 where there is none.
-if [ -z "${DISPLAY:-}" ]; then
-    export DISPLAY=:77
-    [ -e /tmp/.X11-unix/X77 ] || { (Xvfb :77 -screen 0 1024x768x24 >/dev/null 2>&1 &); sleep 1; }
-fi
+source scripts/display.sh
 run_tests 003_VGPTZRemote/tests/bin/Debug/net48/VGPTZRemote.Tests.dll
 
 bash scripts/slider.sh stop
