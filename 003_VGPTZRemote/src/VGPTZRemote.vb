@@ -132,7 +132,7 @@ Public Class VGPTZRemote
 
     ''' <summary>
     ''' Commands 0 to 14; each button's Tag holds its command number. Pan and tilt send the speed,
-    ''' zoom the lens speed.
+    ''' zoom and focus the lens speed.
     ''' </summary>
     Private Sub btn_Command_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stop.Click, btn_PanLeft.Click, btn_PanRight.Click, btn_TiltUp.Click, btn_TiltDown.Click, btn_ZoomIn.Click, btn_ZoomOut.Click, btn_IrisOpen.Click, btn_IrisClose.Click, btn_FocusNear.Click, btn_FocusFar.Click, btn_Flip.Click, btn_StartPattern.Click, btn_StopPattern.Click, btn_RunPattern.Click
         Dim nCamera As Integer = SelectedCamera()
@@ -142,7 +142,7 @@ Public Class VGPTZRemote
         Select Case nCommand
             Case PTZConstants.PTZPANLEFT To PTZConstants.PTZTILTDOWN
                 strParms = CStr(nud_Speed.Value)
-            Case PTZConstants.PTZZOOMIN, PTZConstants.PTZZOOMOUT
+            Case PTZConstants.PTZZOOMIN, PTZConstants.PTZZOOMOUT, PTZConstants.PTZFOCUSNEAR, PTZConstants.PTZFOCUSFAR
                 strParms = CStr(nud_LensSpeed.Value)
         End Select
         SendCommand(nCamera, nCommand, strParms)
@@ -310,7 +310,7 @@ Public Class VGPTZRemote
     Public Function GetPTZUsers() As Boolean
         Dim objUserList As com.garranix.TSSXMLPTZUsers
         Try
-            objUserList = GetService().GetPTZUsers("", "")
+            objUserList = GetService().GetPTZUsers(strAutoLoginUsername, strAutoLoginPassword)
         Catch ex As Exception
             Return False
         End Try

@@ -57,7 +57,8 @@ Public Module PTZ
     ''' </summary>
     Sub New()
 
-        qCommand = New Collections.Queue
+        ' The web service's threads enqueue while the timer's thread dequeues.
+        qCommand = Collections.Queue.Synchronized(New Collections.Queue)
         tm_CommandQueue = New System.Timers.Timer
 
         ' set up the timer
@@ -76,22 +77,28 @@ Public Module PTZ
     End Sub
     ''' <summary>
     ''' Elapsed fires on a thread-pool thread every 250 ms whether or not the previous tick has
-    ''' returned. The bSending flag stops a second tick from draining the queue while an earlier
-    ''' tick is still sending, so commands go out one at a time and in queue order.
+    ''' returned. The bSending flag, tested and set under one lock, stops a second tick from
+    ''' draining the queue while an earlier tick is still sending, so commands go out one at a time
+    ''' and in queue order. A command that fails is dropped and the next tick goes on.
     ''' </summary>
     Private Sub TimerEventProcessor(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
-        If bSending = True Then
-            Exit Sub
-        Else
-            bSending = True
-        End If
-        While qCommand.Count > 0
-            DoSendCommand(CType(qCommand.Dequeue, QueueItem))
-            ' Leaves a 50 ms gap between consecutive commands. A backlog of four commands
-            ' therefore takes at least 200 ms plus the time each write takes.
-            Thread.Sleep(50)
-        End While
-        bSending = False
+        SyncLock tm_CommandQueue
+            If bSending = True Then
+                Exit Sub
+            Else
+                bSending = True
+            End If
+        End SyncLock
+        Try
+            While qCommand.Count > 0
+                DoSendCommand(CType(qCommand.Dequeue, QueueItem))
+                ' Leaves a 50 ms gap between consecutive commands. A backlog of four commands
+                ' therefore takes at least 200 ms plus the time each write takes.
+                Thread.Sleep(50)
+            End While
+        Finally
+            bSending = False
+        End Try
     End Sub
     Public Function WriteLog(ByRef strContext As String, ByRef strText As String, Optional ByVal bIncludeIP As Boolean = False)
         Dim dateNow As Date = Now()
@@ -173,6 +180,7 @@ Public Module PTZ
         Select Case oItem.nStopBits
             Case 0
             Case 1 : nNumStopBits = 0
+            Case 2 : nNumStopBits = 2
         End Select
 
         SerialWrapper.Setup(se, oItem.nBaudRate, oItem.nDataBits, oItem.nParity, nNumStopBits)
@@ -181,7 +189,7 @@ Public Module PTZ
         ' Nothing, because UBound throws on it.
         nNumBytes = UBound(oItem.arrData) + 1
 
-        SerialWrapper.Write1(se, oItem.arrData, nNumBytes, 0, 0, 800000)
+        SerialWrapper.Write1(se, oItem.arrData, nNumBytes, IntPtr.Zero, IntPtr.Zero, 800000)
 
         SerialWrapper.Close(se)
         SerialWrapper.DeleteSerial(se)
@@ -198,16 +206,16 @@ Public Module PTZ
         Return "16"
     End Function
     ''' <summary>
-    ''' PTZ_Settings.Load swallows its own errors. A missing or unreadable file leaves the current
-    ''' module values in place.
+    ''' PTZ_Settings.Load swallows its own errors and returns False. A missing or unreadable file
+    ''' leaves the current module values in place.
     ''' </summary>
     Public Function Load() As Boolean
         Dim oPTZSettings As New PTZ_Settings
-        oPTZSettings.Load()
+        Return oPTZSettings.Load()
     End Function
     Public Function Save() As Boolean
         Dim oPTZSettings As New PTZ_Settings
-        oPTZSettings.Save()
+        Return oPTZSettings.Save()
     End Function
 End Module
 
@@ -280,10 +288,10 @@ Public Class SerialWrapper
     Public Shared Function GetHandshaking(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?Write@CSerial@@UAEJPBXIPAKPAU_OVERLAPPED@@K@Z", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Write1(ByVal this As IntPtr, ByVal arrData() As Byte, ByVal nLen As Integer, ByVal pdwWritten As Long, ByVal lpOverlapped As Long, ByVal dwTimeout As Long) As Integer
+    Public Shared Function Write1(ByVal this As IntPtr, ByVal arrData() As Byte, ByVal nLen As Integer, ByVal pdwWritten As IntPtr, ByVal lpOverlapped As IntPtr, ByVal dwTimeout As Integer) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?Write@CSerial@@UAEJPBDPAKPAU_OVERLAPPED@@K@Z", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Write2(ByVal this As IntPtr, ByVal pString As String, ByVal pdwWritten As Long, ByVal lpOverlapped As Long, ByVal dwTimeout As Long) As Integer
+    Public Shared Function Write2(ByVal this As IntPtr, ByVal pString As String, ByVal pdwWritten As IntPtr, ByVal lpOverlapped As IntPtr, ByVal dwTimeout As Integer) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?Read@CSerial@@UAEJPAXIPAKPAU_OVERLAPPED@@K@Z", CallingConvention:=CallingConvention.ThisCall)>
     Public Shared Function Read(ByVal this As IntPtr, ByVal s As String) As Integer
@@ -357,9 +365,14 @@ End Class
 
 Public Class PTZ_Settings
 
-    Public Sub Save()
+    ''' <summary>
+    ''' Every caller makes its own PTZ_Settings, so the writers share one lock.
+    ''' </summary>
+    Private Shared objFileLock As New Object
 
-        SyncLock Me
+    Public Function Save() As Boolean
+
+        SyncLock objFileLock
 
             'Serialize object to a text file
             Try
@@ -398,20 +411,23 @@ Public Class PTZ_Settings
 
                 Dim dummy As Integer
                 dummy = 0
+                Return False
 
             End Try
 
         End SyncLock
+        Return True
 
-    End Sub
-    Public Sub Load()
+    End Function
+    Public Function Load() As Boolean
 
+        Dim objFileStream As IO.FileStream = Nothing
         'Deserialize text file to a new object.
         Try
 
             ' FileMode.Open throws when the file does not exist. The catch then leaves every
             ' module value unchanged.
-            Dim objFileStream As New IO.FileStream(PTZ.strComSettingsFileName, IO.FileMode.Open)
+            objFileStream = New IO.FileStream(PTZ.strComSettingsFileName, IO.FileMode.Open)
             Dim objXMLSerializer As New Xml.Serialization.XmlSerializer(GetType(PTZSettings))
             Dim objSettings As PTZSettings = CType(objXMLSerializer.Deserialize(objFileStream), PTZSettings)
             ' The fields are assigned in order. If one conversion fails, the fields before it
@@ -442,8 +458,11 @@ Public Class PTZ_Settings
             ' Handle exception here
             Dim dummy As Integer
             dummy = 0
+            If objFileStream IsNot Nothing Then objFileStream.Close()
+            Return False
 
         End Try
+        Return True
 
-    End Sub
+    End Function
 End Class

@@ -163,8 +163,8 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraTilt(nCameraAddress, Pelco.P.Tilt.Tiltdown, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
                     Case 5
-                        ' For zoom, strParameters is a lens speed index from 0 to 3, not a
-                        ' pan-style speed.
+                        ' For zoom and focus, strParameters is a lens speed index from 0 to 3,
+                        ' not a pan-style speed.
                         nNumber = CInt(strParameters)
 
                         oP_lsZ = GetPelcoPLensSpeed(nNumber)
@@ -189,10 +189,12 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisclose))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
                     Case 9
+                        oP_lsF = GetPelcoPLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.SetFocusLensSpeed(nCameraAddress, oP_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraFocus(nCameraAddress, Pelco.P.Focus.Focusnear))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
                     Case 10
+                        oP_lsF = GetPelcoPLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.SetFocusLensSpeed(nCameraAddress, oP_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraFocus(nCameraAddress, Pelco.P.Focus.Focusfar))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
@@ -286,10 +288,12 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisclose))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
                     Case 9
+                        oD_lsF = GetPelcoDLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.SetFocusLensSpeed(nCameraAddress, oD_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraFocus(nCameraAddress, Pelco.D.Focus.Focusnear))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
                     Case 10
+                        oD_lsF = GetPelcoDLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.SetFocusLensSpeed(nCameraAddress, oD_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraFocus(nCameraAddress, Pelco.D.Focus.Focusfar))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
@@ -337,16 +341,16 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 1
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraPan(nCameraAddress, Pelco.CTN.Pan.Panleft, CInt(strParameters)))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 2
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraPan(nCameraAddress, Pelco.CTN.Pan.Panright, CInt(strParameters)))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 3
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraTilt(nCameraAddress, Pelco.CTN.Tilt.Tiltup, CInt(strParameters)))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 4
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraTilt(nCameraAddress, Pelco.CTN.Tilt.Tiltdown, CInt(strParameters)))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 5
 
                         nNumber = CInt(strParameters)
@@ -356,7 +360,7 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.SetZoomLensSpeed(nCameraAddress, oC_lsZ))
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraZoom(nCameraAddress, Pelco.CTN.Zoom.Zoomin))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 6
 
                         nNumber = CInt(strParameters)
@@ -366,23 +370,25 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.SetZoomLensSpeed(nCameraAddress, oC_lsZ))
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraZoom(nCameraAddress, Pelco.CTN.Zoom.Zoomout))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 7
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraIrisSwitch(nCameraAddress, Pelco.CTN.Iris.Irisopen))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 8
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraIrisSwitch(nCameraAddress, Pelco.CTN.Iris.Irisclose))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 9
 
+                        oC_lsF = GetCTNCOMLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.SetFocusLensSpeed(nCameraAddress, oC_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraFocus(nCameraAddress, Pelco.CTN.Focus.Focusnear))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 10
 
+                        oC_lsF = GetCTNCOMLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.SetFocusLensSpeed(nCameraAddress, oC_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraFocus(nCameraAddress, Pelco.CTN.Focus.Focusfar))
-                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
+                        If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
                     Case 11 : PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Flip(nCameraAddress))
                     Case 12
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Pattern(nCameraAddress, Pelco.CTN.PatternAction.startpat))
@@ -808,7 +814,7 @@ Public Class PTZCamera
                 objSerializer.Serialize(objStream, objSaveSettings)
                 objStream.Close()
             Catch ex As Exception
-                Return True
+                Return False
             End Try
             Return True
         End Function
@@ -818,8 +824,8 @@ Public Class PTZCamera
         ''' the open fails before any assignment.
         ''' </summary>
         Public Function Load(ByRef objRem As PTZCamera) As Boolean
+            Dim objStream As FileStream = Nothing
             Try
-            Dim objStream As FileStream
             Dim objSettings As PTZCameraSettings
             Dim i As Integer
             Dim objTemp1 As CameraPreset
@@ -858,6 +864,7 @@ Public Class PTZCamera
                 Next
                 objStream.Close()
             Catch ex As Exception
+                If objStream IsNot Nothing Then objStream.Close()
                 Return False
             End Try
             Return True

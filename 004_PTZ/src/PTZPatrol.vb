@@ -403,10 +403,11 @@ Public Class PTZPatrol
         If DecimalTime + GMTOffset > 24 Then DecimalTime = DecimalTime - 24
         minutes = Math.Abs(DecimalTime + GMTOffset)
         hours = Int(minutes)
-        minutes = 60 * (minutes - hours)
-
-        ' Adding 0.5 rounds to the nearest minute before hours and minutes are packed as hhmm.
-        result = Right("0000" & CStr(Int(hours * 100 + minutes + 0.5)), 4)
+        ' Adding 0.5 rounds to the nearest minute; a minute that rounds to 60 carries into the
+        ' hour before hours and minutes are packed as hhmm.
+        minutes = Int(60 * (minutes - hours) + 0.5)
+        If minutes = 60 Then hours = hours + 1 : minutes = 0
+        result = Right("0000" & CStr(hours * 100 + minutes), 4)
         GetMilitaryTime = Left(result, 2) & ":" & Right(result, 2)
     End Function
     '-------------------------------------------

@@ -119,9 +119,9 @@ Public Class PTZPatrols
         ' Serializes only against other code that also locks this instance.
         SyncLock Me
             Dim pset As New PatrolSettings
-            pset.Save(Me)
+            Save = pset.Save(Me)
         End SyncLock
-        Return True
+        Return Save
     End Function
     '-------------------------------------------
     ' Routine to save all patrol information to file
@@ -153,6 +153,7 @@ Public Class PTZPatrols
         Dim loaded As Boolean
         Dim pset As New PatrolSettings
         loaded = pset.Load(Me)
+        Return loaded
     End Function
     '-------------------------------------------
     Public Function ReadOLD() As Boolean

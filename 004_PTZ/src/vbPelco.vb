@@ -62,9 +62,9 @@ Public Class PTZCameras
     Function Save() As Boolean
         SyncLock Me
             Dim objSettings As New CameraSettings()
-            objSettings.Save(Me)
+            Save = objSettings.Save(Me)
         End SyncLock
-        Return True
+        Return Save
     End Function
 
     ''' <summary>
@@ -231,6 +231,7 @@ Public Class CameraSettings
                     .nAutoHomeDelay = CInt(xmlCamera.AutoHomeDelay)
                     .nAutoHomeAction = CInt(xmlCamera.AutoHomeAction)
                     .strAutoHomeParameters = xmlCamera.AutoHomeParameters
+                    .bLocked = CBool(xmlCamera.Locked)
                     .arrPresets.Clear()
                     Dim nPreset As Integer
                     For nPreset = 0 To xmlCamera.Presets.Count - 1

@@ -37,7 +37,7 @@ Public Class EngineTests
         oPatrols.Save()
 
         Dim oLoaded As New PTZ.PTZPatrols
-        oLoaded.Load()
+        Assert.True(oLoaded.Load())
         Assert.Equal(1, oLoaded.Size)
         Dim oBack As PTZ.PTZPatrol = oLoaded(0)
         Assert.Equal(oPatrol.Write(), oBack.Write())
@@ -75,7 +75,8 @@ Public Class EngineTests
         oCams(0).strDeviceID = "4"
         oCams(0).SetPreset(5, "Desk")
         oCams(1).bActive = True
-        oCams.Save()
+        oCams(1).bLocked = True
+        Assert.True(oCams.Save())
 
         Dim oLoaded As New PTZ.PTZCameras
         oLoaded.Load()
@@ -85,7 +86,24 @@ Public Class EngineTests
         Assert.Equal("4", oLoaded(0).strDeviceID)
         Assert.Equal("Desk;5;5;100", oLoaded(0).GetPresetStringFromPresets())
         Assert.True(oLoaded(1).bActive)
+        Assert.True(oLoaded(1).bLocked)
         Assert.Equal("Camera 2", oLoaded(1).strName)
+    End Sub
+
+    <Fact>
+    Public Sub CameraSaveFailuresAreReported()
+        ' A folder stands where each file should be written.
+        Dim strDir As String = TempFile("unwritable")
+        Directory.CreateDirectory(Path.Combine(strDir, "VGPTZCAMERA.XML"))
+        PTZ.PTZCameras.strFileName = strDir
+        Assert.False(New PTZ.PTZCameras().Save())
+        Dim strOld As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = strDir
+        Try
+            Assert.False(New PTZ.PTZCamera.PTZCamera_Settings().Save(New PTZ.PTZCamera))
+        Finally
+            Environment.CurrentDirectory = strOld
+        End Try
     End Sub
 
     <Fact>

@@ -61,6 +61,21 @@ Public Class SerialTests
         oCam.bSendStop = True
         oCam.SendCommand(PTZ.PTZConstants.PTZTILTUP, "16", False)
         Assert.Equal("FF-02-00-08-00-10-1A-FF-02-00-00-00-00-02", ReadPort(13, 14))
+
+        ' A CTN camera gets its own protocol's stop.
+        Dim oCTNCam As PTZ.PTZCamera = NewCamera(18, PTZ.PTZConstants.PROTOCOLCTNCOM)
+        oCTNCam.bSendStop = True
+        oCTNCam.SendCommand(PTZ.PTZConstants.PTZPANLEFT, "20", False)
+        Dim oCTN As New Pelco.CTN
+        Assert.Equal(BitConverter.ToString(oCTN.CameraPan(1, Pelco.CTN.Pan.Panleft, 20)) & "-" & BitConverter.ToString(oCTN.CameraStop(1)), ReadPort(18, 14))
+    End Sub
+
+    <Fact>
+    Public Sub CommandAfterAFailedOneIsStillSent()
+        NewCamera(19, PTZ.PTZConstants.PROTOCOLPELCOD)
+        PTZ.PTZ.SendCommand(19, 9600, 8, 0, 1, Nothing)
+        PTZ.PTZ.SendCommand(19, 9600, 8, 0, 1, New Byte() {1, 2, 3})
+        Assert.Equal("01-02-03", ReadPort(19, 3))
     End Sub
 
     <Fact>

@@ -25,8 +25,8 @@ int Serial_Open(serial_t *self, const char *device, int in_queue, int out_queue,
 
 int Serial_Setup(serial_t *self, int baud_rate, int data_bits, int parity, int stop_bits) { return 0; }
 
-int Serial_Write(serial_t *self, const unsigned char *data, int length, long long written,
-                 long long overlapped, long long timeout)
+int Serial_Write(serial_t *self, const unsigned char *data, int length, unsigned int *written,
+                 void *overlapped, unsigned int timeout)
 {
     FILE *port = fopen(self->path, "ab");
     if (!port)
