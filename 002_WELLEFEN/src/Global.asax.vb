@@ -151,20 +151,25 @@ Public Class [Global]
 
     ''' <summary>
     ''' System.Timers.Timer raises Elapsed on thread-pool threads, so a tick can start while the
-    ''' previous one is still running. The flag makes such a tick return at once.
+    ''' previous one is still running. The flag, tested and set under one lock, makes such a tick
+    ''' return at once.
     ''' </summary>
     Private Sub TimerEventProcessor(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
         ' Fires every second to check for idle and schedule events
         ' bProcessingTimer is used as a semaphore to prevent reentrancy
-        If bProcessingTimer Then Return
-        CheckTriggerFiles()
+        SyncLock tm_Idle
+            If bProcessingTimer Then Return
+            bProcessingTimer = True
+        End SyncLock
 
-        bProcessingTimer = True
         Try
+            CheckTriggerFiles()
             Dim i As Integer
             ' nIdleSecs goes up on every tick for every camera, active or not. At a 1000 ms
             ' interval it counts roughly one per second.
             For i = 0 To oCams.Size - 1
+              ' A camera whose fields or commands fail is logged and the next camera goes on.
+              Try
                 oCams.Item(i).nIdleSecs += 1
                 If oCams.Item(i).bActive Then
                     Dim strPatrolFilter As String
@@ -255,11 +260,14 @@ Public Class [Global]
                         End If
                     End If
                 End If
+              Catch ex As Exception
+                PTZ.PTZ.WriteLog(oCams.Item(i).strName, "Timer Error-" & ex.Message, False)
+              End Try
             Next
         Catch ex As Exception
+            PTZ.PTZ.WriteLog("PTZ Pro Timer", "Timer Error-" & ex.Message, False)
         End Try
-        ' An exception skips the cameras left in this tick but still reaches this line, so later
-        ' ticks keep running.
+        ' An exception still reaches this line, so later ticks keep running.
         bProcessingTimer = False
 
     End Sub

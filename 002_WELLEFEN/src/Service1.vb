@@ -197,7 +197,11 @@ Public Class Service1
 
         Dim y As Integer
 
-        If (objPTZUsers.Size > 0) Then
+        ' Only a caller who gives a stored username and its password gets the users.
+        Dim nUser As Integer = objPTZUsers.FindUserByUsername(UserName)
+        If nUser > -1 Then boolGetRecords = objPTZUsers.Item(nUser).Authenticate(UserPassword)
+
+        If (boolGetRecords And objPTZUsers.Size > 0) Then
             ReDim objXMLPTZUsers.arrPTZUsers(objPTZUsers.Size - 1)
             Dim objPTZUser As PTZUser
 

@@ -91,7 +91,10 @@ Public Class ServiceTests
 
     <Fact>
     Public Sub UsersRoundTripAndOutOfRange()
-        Dim oUsers As com.garranix.TSSXMLPTZUsers = Service.GetPTZUsers("", "")
+        ' Only a stored user with its password gets the list.
+        Assert.Equal(0, Service.GetPTZUsers("", "").Count)
+        Assert.Equal(0, Service.GetPTZUsers("admin", "wrong").Count)
+        Dim oUsers As com.garranix.TSSXMLPTZUsers = Service.GetPTZUsers("admin", "admin")
         Assert.Equal("admin", oUsers.PTZUsers(0).Username)
         Dim oGuard As New com.garranix.TSSXMLPTZUser
         oGuard.Username = "guard"
@@ -101,7 +104,7 @@ Public Class ServiceTests
         oUsers.PTZUsers = {oUsers.PTZUsers(0), oGuard}
         oUsers.Count = 2
         Assert.True(Service.SetPTZUsers(oUsers))
-        Dim oBack As com.garranix.TSSXMLPTZUsers = Service.GetPTZUsers("", "")
+        Dim oBack As com.garranix.TSSXMLPTZUsers = Service.GetPTZUsers("admin", "admin")
         Assert.Equal(2, oBack.Count)
         Assert.Equal("guard", oBack.PTZUsers(1).Username)
         Assert.Equal("1,2", oBack.PTZUsers(1).Cameras)
@@ -109,7 +112,7 @@ Public Class ServiceTests
         oGuard.Cameras = "3"
         Assert.False(Service.SetPTZUser(2, oGuard))
         Assert.True(Service.SetPTZUser(1, oGuard))
-        Assert.Equal("3", Service.GetPTZUsers("", "").PTZUsers(1).Cameras)
+        Assert.Equal("3", Service.GetPTZUsers("admin", "admin").PTZUsers(1).Cameras)
     End Sub
 
     <Fact>
