@@ -23,6 +23,7 @@ Public Class AboutGarraNix
         Me.lbl_Text.Text = Me.lbl_Text.Text & "Toll Free: 555 010 0199" + Chr(13) + Chr(10)
         Me.lbl_Text.Text = Me.lbl_Text.Text & "email: info@garranix.example" + Chr(13) + Chr(10)
         Me.lbl_Text.Text = Me.lbl_Text.Text & "www.garranix.example" + Chr(13) + Chr(10)
+        MyBase.OnLoad(e)
     End Sub
 
 #End Region

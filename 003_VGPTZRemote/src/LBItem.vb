@@ -31,7 +31,7 @@ Public Class LBItem
                 ElseIf CDbl(strSort) < CDbl(lbi.strSort) Then
                     Return -1
                 ElseIf CDbl(strSort) = CDbl(lbi.strSort) Then
-                    Return -1
+                    Return 0
                 End If
             Else
                 Return StrComp(strSort, lbi.strSort)

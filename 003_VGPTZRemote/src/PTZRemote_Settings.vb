@@ -61,15 +61,16 @@ Public Class PTZRemote_Settings
             End With
 
         Catch excep As Exception
-            Save = True
+            Return False
         End Try
         Save = True
     End Function
 
     Public Function Load(ByRef objRem As VGPTZRemote) As Boolean
         Load = False
+        Dim settings_fs As FileStream = Nothing
         Try
-            Dim settings_fs As New FileStream(objRem.strOptionsFileName, FileMode.Open)
+            settings_fs = New FileStream(objRem.strOptionsFileName, FileMode.Open)
             Dim serializer As New XmlSerializer(GetType(PTZRemoteSettings))
             Dim senderSettings As PTZRemoteSettings = CType(serializer.Deserialize(settings_fs), PTZRemoteSettings)
 
@@ -94,7 +95,8 @@ Public Class PTZRemote_Settings
                 settings_fs.Close()
             End With
         Catch excep As Exception
-            Load = False
+            If settings_fs IsNot Nothing Then settings_fs.Close()
+            Return False
         End Try
         Load = True
     End Function

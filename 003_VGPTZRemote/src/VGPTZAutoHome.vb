@@ -86,6 +86,7 @@ Public Class VGPTZAutoHome
             Case PTZConstants.PTZAUTOHOMEACTIVEPATROL '=4  ' start most recently active patrol 
                 Me.rb_GoActivePatrol.Checked = True
         End Select
+        MyBase.OnLoad(e)
     End Sub
     ''' <summary>
     ''' Exact, case-sensitive match against names already in dm_Patrols, so it must run after that
@@ -141,8 +142,14 @@ Public Class VGPTZAutoHome
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
+        ' CInt needs the box to hold a number: otherwise the dialog stays open and nothing is
+        ' written back.
+        If Not IsNumeric(Me.txt_AutoHomeDelay.Text) Then
+            MessageBox.Show("Auto Home Delay must be a number", "Auto Home Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.DialogResult = DialogResult.None
+            Exit Sub
+        End If
         Me.objCam.bAutoHomeEnable = Me.chk_AutoHomeEnable.Checked
-        ' CInt needs the box to hold a number.
         Me.objCam.nAutoHomeDelay = CInt(Me.txt_AutoHomeDelay.Text)
         If Me.rb_GoPreset.Checked = True Then
             Me.objCam.nAutoHomeAction = PTZConstants.PTZAUTOHOMEPRESET

@@ -38,6 +38,7 @@ Partial Public Class VGPTZLogin
             cmb_Server.Items.Add(Caller.arrServers(nCount))
         Next
         If Caller.arrServers.Count > 0 Then cmb_Server.SelectedIndex = nDefaultIndex
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
@@ -59,31 +60,31 @@ Partial Public Class VGPTZLogin
         fProgress.Refresh()
         If Not Caller.CheckServerVersion Then
             MessageBox.Show("PTZ Pro Remote cannot connect to an earlier version of PTZ Pro Server", "Version Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            fProgress.Hide()
+            fProgress.Close()
             Close()
             Exit Sub
         End If
         If Not Caller.GetComSettings Then
             MessageBox.Show("Unable to obtain General configuration from PTZ Pro Server", "Login Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            fProgress.Hide()
+            fProgress.Close()
             Close()
             Exit Sub
         End If
         If Not Caller.GetPTZUsers Then
             MessageBox.Show("Unable to obtain User configuration from PTZ Pro Server", "Login Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            fProgress.Hide()
+            fProgress.Close()
             Close()
             Exit Sub
         End If
         If Not Caller.GetPTZCameras Then
             MessageBox.Show("Unable to obtain Camera configuration from PTZ Pro Server", "Login Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            fProgress.Hide()
+            fProgress.Close()
             Close()
             Exit Sub
         End If
         If Not Caller.GetPTZPatrols Then
             MessageBox.Show("Unable to obtain Patrol configuration from PTZ Pro Server", "Login Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            fProgress.Hide()
+            fProgress.Close()
             Close()
             Exit Sub
         End If
@@ -98,8 +99,10 @@ Partial Public Class VGPTZLogin
             Else
                 MessageBox.Show("Incorrect Username or Password", "Login Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
+        Else
+            MessageBox.Show("Incorrect Username or Password", "Login Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
-        fProgress.Hide()
+        fProgress.Close()
         Close()
     End Sub
 

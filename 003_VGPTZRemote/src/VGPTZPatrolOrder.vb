@@ -28,6 +28,7 @@ Public Class VGPTZPatrolOrder
 		objCams 	= Caller.objCams
 		objPatrols 	= Caller.objPatrols
 		UpdateControls()
+		MyBase.OnLoad(e)
 	End Sub 'OnLoad
 
 

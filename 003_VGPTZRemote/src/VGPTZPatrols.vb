@@ -31,6 +31,7 @@ Public Class VGPTZPatrols
         ' With CheckOnClick off, the first click on a row only selects it. That selection sets
         ' nPreset for Edit Dwell without toggling the check.
         chklb_Presets.CheckOnClick = False
+        MyBase.OnLoad(e)
     End Sub
     Private Function GetPTZPatrols() As Boolean
         Dim strHTTP As String = "http://" + Caller.strIPAddress
@@ -332,6 +333,15 @@ Public Class VGPTZPatrols
         If nPatrol > -1 Then
             Dim objPatrol As PTZPatrol = objPatrols(nPatrol)
             strName = objPatrol.strName
+            ' The same checks as Add, the patrol's own name aside.
+            If Len(Trim(txt_Name.Text)) = 0 Then
+                MessageBox.Show("Patrol Name cannot be blank", "Patrol Name Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            If StrComp(Trim(txt_Name.Text), strName) <> 0 And FindLBPatrolByPatrolname(Trim(txt_Name.Text)) > -1 Then
+                MessageBox.Show("Patrol Name already exists", "Patrol Name Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
         End If
         DoUpdateCurrentPatrol()
         If nPatrol > -1 Then
@@ -425,6 +435,7 @@ Public Class VGPTZPatrols
                 ' The preset object is passed in, and the dialog works on it directly.
                 dlgVGPTZEditPreset.oPreset = objPreset
                 dlgVGPTZEditPreset.ShowDialog()
+                dlgVGPTZEditPreset.Dispose()
                 UpdateSelections()
             End If
         End If
@@ -441,6 +452,7 @@ Public Class VGPTZPatrols
             vgptz.nCamera = nCamera
             vgptz.nPatrol = nPatrol
             vgptz.ShowDialog()
+            vgptz.Dispose()
             ' The order dialog can reorder the patrol's presets, so the old selection is dropped.
             nPreset = -1
             UpdateSelections()
@@ -462,6 +474,7 @@ Public Class VGPTZPatrols
         ' from it.
         vgptz.oPatrol = objPatrols(nPatrol)
         vgptz.ShowDialog()
+        vgptz.Dispose()
         UpdateSelections()
     End Sub
 

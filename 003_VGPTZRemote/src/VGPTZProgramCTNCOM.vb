@@ -28,6 +28,7 @@ Public Class VGPTZProgramCTNCOM
     ''' </summary>
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         objCams = Caller.objCams
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub btn_Up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Up.Click
@@ -118,7 +119,7 @@ Public Class VGPTZProgramCTNCOM
     End Sub
 
     Private Sub btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Help.Click
-        Dim showtopic As HelpNavigator = HelpNavigator.TableOfContents
+        Dim showtopic As HelpNavigator = HelpNavigator.TopicId
         Help.ShowHelp(Me, helpfile, showtopic, strHelpTopicID)
     End Sub
 

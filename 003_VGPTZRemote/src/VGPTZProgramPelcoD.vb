@@ -22,6 +22,7 @@ Partial Public Class VGPTZProgramPelcoD
     ''' </summary>
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         objCams = Caller.objCams
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub btn_Up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Up.Click
@@ -110,7 +111,7 @@ Partial Public Class VGPTZProgramPelcoD
     End Sub
 
     Private Sub btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Help.Click
-        Dim hn As Windows.Forms.HelpNavigator = HelpNavigator.TableOfContents
+        Dim hn As Windows.Forms.HelpNavigator = HelpNavigator.TopicId
         Help.ShowHelp(Me, helpfile, hn, strHelpTopicID)
     End Sub
 

@@ -33,6 +33,7 @@ Public Class VGPTZProgramPelcoP
 	''' </summary>
 	Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
 		objCams = Caller.objCams
+		MyBase.OnLoad(e)
 	End Sub
 
 #Region "2.0.4 update"
@@ -191,9 +192,9 @@ Public Class VGPTZProgramPelcoP
 	Private Sub btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Help.Click
 
 
-		' Opens the help file at its table of contents, with this form as the owner of the help
+		' Opens the help file at this dialog's topic, with this form as the owner of the help
 		' window.
-		Call System.Windows.Forms.Help.ShowHelp(Me, helpfile, System.Windows.Forms.HelpNavigator.TableOfContents, strHelpTopicID)
+		Call System.Windows.Forms.Help.ShowHelp(Me, helpfile, System.Windows.Forms.HelpNavigator.TopicId, strHelpTopicID)
 
 	End Sub
 

@@ -146,14 +146,16 @@ Public Class VGPTZRemoteSettings
         ' Given the current enable setting, set the CheckBox.
         chk_LogPatrolPresets.Checked = Caller.bLogPatrolPresets
 
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
         Caller.strServerName = Trim(txt_ServerName.Text)
         Caller.strServerDesc = Trim(txt_ServerDesc.Text)
-        Caller.nLocalComPort = dm_ComPort.SelectedItem
-        Caller.nLocalBaudRate = dm_BaudRate.SelectedItem
-        Caller.nLocalDataBits = dm_DataBits.SelectedItem
+        ' A list with nothing selected keeps its old value.
+        If dm_ComPort.SelectedIndex > -1 Then Caller.nLocalComPort = dm_ComPort.SelectedItem
+        If dm_BaudRate.SelectedIndex > -1 Then Caller.nLocalBaudRate = dm_BaudRate.SelectedItem
+        If dm_DataBits.SelectedIndex > -1 Then Caller.nLocalDataBits = dm_DataBits.SelectedItem
         ' This mapping must mirror the one in OnLoad; with nothing selected, the parity keeps its
         ' old value.
         Select Case CStr(dm_Parity.SelectedItem)
@@ -164,15 +166,15 @@ Public Class VGPTZRemoteSettings
             Case "Even"
                 Caller.nLocalParity = 2
         End Select
-        Caller.nLocalStopBits = dm_StopBits.SelectedItem
+        If dm_StopBits.SelectedIndex > -1 Then Caller.nLocalStopBits = dm_StopBits.SelectedItem
         Caller.strLocalLocation = txt_Location.Text
         Caller.nLocalLatitude = txt_Latitude.Text
         Caller.nLocalLongitude = txt_Longitude.Text
-        Caller.nLocalTimeZone = dm_Timezone.SelectedItem
+        If dm_Timezone.SelectedIndex > -1 Then Caller.nLocalTimeZone = dm_Timezone.SelectedItem
         Caller.bLocalDaylightSavings = chk_DaylightSavings.Checked
 
         Caller.bLogEnable = chk_LogEnable.Checked
-        Caller.strLogRollover = dm_LogRollover.SelectedItem
+        If dm_LogRollover.SelectedIndex > -1 Then Caller.strLogRollover = dm_LogRollover.SelectedItem
         Caller.bLogRemoteAccess = chk_LogRemoteAccess.Checked
         Caller.bLogAutoHome = chk_LogAutoHome.Checked
         Caller.bLogPatrolPresets = chk_LogPatrolPresets.Checked

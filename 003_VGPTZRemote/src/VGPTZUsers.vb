@@ -20,8 +20,8 @@ Public Class VGPTZUsers
     Public objUsers As PTZ.PTZUsers
     ' Pointer to the VGPTZRemote object passed via constructor
     Public Caller As VGPTZRemote
-    ' Pointer to current selected PTZ User
-    Public nUser As Integer = 0
+    ' Pointer to current selected PTZ User, -1 when none is selected
+    Public nUser As Integer = -1
 
     Protected Overloads Overrides Sub OnLoad(ByVal e As EventArgs)
         ' Set CheckBox property of checked list box
@@ -30,6 +30,7 @@ Public Class VGPTZUsers
         objUsers = Caller.objUsers
         GetPTZUsers()
         UpdateControls()
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
@@ -49,7 +50,7 @@ Public Class VGPTZUsers
         Try
             objPTZSvc = New com.garranix.VGPTZService()
             objPTZSvc.Url = strURL
-            objUserList = objPTZSvc.GetPTZUsers("", "")
+            objUserList = objPTZSvc.GetPTZUsers(Caller.strAutoLoginUsername, Caller.strAutoLoginPassword)
         Catch e As Exception
             System.Windows.Forms.MessageBox.Show("Error retrieving PTZ Users from Server", "PTZ Users Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             Return False
@@ -184,7 +185,11 @@ Public Class VGPTZUsers
         End If
 
         ' check to ensure that there if at least one other user with admin privileges
-        If (lb_Users.Items.Count = 1) Then
+        Dim bOtherAdmin As Boolean = False
+        For i As Integer = 0 To objUsers.Size() - 1
+            If i <> nIndex And InStr(objUsers.Item(i).strPrivileges, 3) > 0 Then bOtherAdmin = True
+        Next
+        If (lb_Users.Items.Count = 1) Or Not bOtherAdmin Then
             System.Windows.Forms.MessageBox.Show("Cannot delete All Users. Single User must have Administrative Privileges.", "Delete Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -204,7 +209,7 @@ Public Class VGPTZUsers
             If (objUsers.RemoveUser(nIndex)) Then
                 lb_Users.Items.RemoveAt(nIndex)
             End If
-            nUser = 0
+            nUser = -1
         End If
     End Sub
 
@@ -237,10 +242,9 @@ Public Class VGPTZUsers
         Dim objUser As PTZ.PTZUser
         For i = 0 To (objUsers.Size() - 1)
             objUser = objUsers.Item(i)
-            ' Only add non-empty usernames.
-            If (Len(objUser.strUsername) > 0) Then
-                lb_Users.Items.Add(objUser.strUsername)
-            End If
+            ' Every user gets a row, an empty username included, so that a row's index is the
+            ' user's index.
+            lb_Users.Items.Add(objUser.strUsername & "")
         Next
 
         ' Update the Cameras list box
@@ -370,6 +374,24 @@ Public Class VGPTZUsers
         End If
 
         If (nUser > -1) Then
+            ' The same checks as Add, the user's own name aside.
+            If (Len(Trim(txt_Username.Text)) = 0) Then
+                System.Windows.Forms.MessageBox.Show("Username cannot be blank", "Username Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            If (Len(Trim(txt_Password.Text)) = 0) Then
+                System.Windows.Forms.MessageBox.Show("Password cannot be blank", "Password Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            If (StrComp(txt_Password.Text, txt_PasswordConfirm.Text) <> 0) Then
+                System.Windows.Forms.MessageBox.Show("Passwords do not match", "Password Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            Dim nFound As Integer = FindLBUserByUsername(Trim(txt_Username.Text))
+            If (nFound > -1 And nFound <> nUser) Then
+                System.Windows.Forms.MessageBox.Show("Username already exists", "Username Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                Exit Sub
+            End If
             Dim objUser As PTZ.PTZUser = objUsers.Item(nUser)
             objUser.strUsername = Trim(txt_Username.Text)
             objUser.strPassword = Trim(txt_Password.Text)

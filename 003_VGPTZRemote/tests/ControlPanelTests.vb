@@ -53,21 +53,42 @@ Public Class ControlPanelTests
 
     <Fact>
     Public Sub UsersDialogRefusesBlankNameAndAddsUser()
+        ' A user with an empty name, right after admin.
+        Dim oUsers As VGPTZRemote.com.garranix.TSSXMLPTZUsers = Remote.Service().GetPTZUsers("admin", "admin")
+        Dim oBlank As New VGPTZRemote.com.garranix.TSSXMLPTZUser
+        oBlank.Username = ""
+        oBlank.Password = "blank"
+        oUsers.PTZUsers = {oUsers.PTZUsers(0), oBlank}.Concat(oUsers.PTZUsers.Skip(1)).ToArray()
+        oUsers.Count = oUsers.PTZUsers.Length
+        Remote.Service().SetPTZUsers(oUsers)
+        Dim strShown As String = ""
         Dim oRemote As New Remote
         oRemote.RunPanel(0,
             Sub(m) Remote.Click(m, "btn_Users"),
             Sub(d)
-                Remote.Click(d, "btn_AddUser")
                 Remote.Control(d, "txt_Username").Text = "viewer"
                 Remote.Control(d, "txt_Password").Text = "pw"
                 Remote.Control(d, "txt_PasswordConfirm").Text = "pw"
+                ' No user is selected yet, so Modify changes none.
+                Remote.Click(d, "btn_Modify")
+                Remote.Control(d, "txt_Username").Text = ""
+                Remote.Click(d, "btn_AddUser")
+                Remote.Control(d, "txt_Username").Text = "viewer"
                 CType(Remote.Control(d, "chk_OperateCamera"), CheckBox).Checked = True
                 CType(Remote.Control(d, "chklb_Cameras"), CheckedListBox).SetItemChecked(1, True)
                 Remote.Click(d, "btn_AddUser")
+                CType(Remote.Control(d, "lb_Users"), ListBox).SelectedItem = "viewer"
+                strShown = Remote.Control(d, "txt_Password").Text
+                Remote.Control(d, "txt_PasswordConfirm").Text = "other"
+                Remote.Click(d, "btn_Modify")
                 Remote.Click(d, "btn_OK")
             End Sub)
         Assert.Contains(oRemote.arrMessages, Function(m) m.Contains("Username cannot be blank"))
-        Dim oUser As VGPTZRemote.com.garranix.TSSXMLPTZUser = Remote.Service().GetPTZUsers("", "").PTZUsers.Single(Function(u) u.Username = "viewer")
+        Assert.Contains(oRemote.arrMessages, Function(m) m.Contains("Passwords do not match"))
+        Assert.Equal("pw", strShown)
+        oUsers = Remote.Service().GetPTZUsers("admin", "admin")
+        Assert.Equal("admin", oUsers.PTZUsers(0).Password)
+        Dim oUser As VGPTZRemote.com.garranix.TSSXMLPTZUser = oUsers.PTZUsers.Single(Function(u) u.Username = "viewer")
         Assert.Equal("pw", oUser.Password)
         Assert.Equal("2", oUser.Privileges)
         Assert.Equal("2", oUser.Cameras)
@@ -84,6 +105,9 @@ Public Class ControlPanelTests
                     Remote.Control(d, "txt_Name").Text = "Tour"
                     Remote.Click(d, "btn_AddPatrol")
                     CType(Remote.Control(d, "lb_Patrols"), ListBox).SelectedItem = "Tour"
+                    Remote.Control(d, "txt_Name").Text = ""
+                    Remote.Click(d, "btn_Modify")
+                    Remote.Control(d, "txt_Name").Text = "Tour"
                     Dim chkPresets As CheckedListBox = Remote.Control(d, "chklb_Presets")
                     chkPresets.SetItemChecked(0, True)
                     chkPresets.SetItemChecked(1, True)
@@ -101,6 +125,7 @@ Public Class ControlPanelTests
                     Remote.Click(d, "btn_OK")
                 End If
             End Sub)
+        Assert.Contains(oRemote.arrMessages, Function(m) m.Contains("Patrol Name cannot be blank"))
         Dim oPatrol As VGPTZRemote.com.garranix.TSSXMLPTZPatrol = Remote.Service().GetPTZPatrols("", "").PTZPatrols.Single(Function(p) p.Name = "Tour")
         Assert.Equal("29|Tour||False|True|30|Yard;2;12;100:Door;1;5;100", oPatrol.Presets)
     End Sub
@@ -113,9 +138,12 @@ Public Class ControlPanelTests
             Sub(m) Remote.Click(m, "btn_AutoHome"),
             Sub(d)
                 CType(Remote.Control(d, "rb_GoPattern"), RadioButton).Checked = True
+                Remote.Control(d, "txt_AutoHomeDelay").Text = "soon"
+                Remote.Click(d, "btn_OK")
                 Remote.Control(d, "txt_AutoHomeDelay").Text = "45"
                 Remote.Click(d, "btn_OK")
             End Sub)
+        Assert.Contains(oRemote.arrMessages, Function(m) m.Contains("Auto Home Delay must be a number"))
         Dim oCam As VGPTZRemote.com.garranix.TSSXMLPTZ = Remote.Service().GetPTZs("", "").PTZs(29)
         Assert.Equal(PTZ.PTZConstants.PTZAUTOHOMEPATTERN, oCam.AutoHomeAction)
         Assert.Equal(45, oCam.AutoHomeDelay)
@@ -137,7 +165,7 @@ Public Class ControlPanelTests
 
     <Fact>
     Public Sub PrivilegesEnableTheirControls()
-        Dim oUsers As VGPTZRemote.com.garranix.TSSXMLPTZUsers = Remote.Service().GetPTZUsers("", "")
+        Dim oUsers As VGPTZRemote.com.garranix.TSSXMLPTZUsers = Remote.Service().GetPTZUsers("admin", "admin")
         Dim oOperator As New VGPTZRemote.com.garranix.TSSXMLPTZUser
         oOperator.Username = "operator"
         oOperator.Password = "op"

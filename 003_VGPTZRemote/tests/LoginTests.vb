@@ -39,7 +39,7 @@ Public Class LoginTests
         Assert.Equal(0, oMain.nUser)
         Assert.Equal(32, oMain.objCams.Size)
         Assert.Equal(Remote.Service().GetPTZs("", "").PTZs(0).Name, oMain.objCams(0).strName)
-        Assert.Equal(Remote.Service().GetPTZUsers("", "").Count, oMain.objUsers.Size)
+        Assert.Equal(Remote.Service().GetPTZUsers("admin", "admin").Count, oMain.objUsers.Size)
         Assert.Equal(1, oMain.objPatrols.Size)
         Assert.Equal("Round", oMain.objPatrols(0).strName)
         Assert.Equal(7, oMain.objPatrols(0).nActiveHours)
@@ -83,6 +83,24 @@ Public Class LoginTests
             oMain.strServerMajorVersion = "2"
             oMain.strServerMinorVersion = "0"
             Assert.True(oMain.CheckServerVersion())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListItemsWithTheSameSortNumberAreEqual()
+        Assert.Equal(0, New VGPTZRemote.LBItem("Door", "1", "5").CompareTo(New VGPTZRemote.LBItem("Yard", "2", "5")))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsFileFailuresAreReported()
+        Dim strSettings As String = SettingsFile()
+        Using oMain As New VGPTZRemote.VGPTZRemote
+            ' A folder where the file should be cannot be written.
+            oMain.strOptionsFileName = Path.GetTempPath()
+            Assert.False(New VGPTZRemote.PTZRemote_Settings().Save(oMain))
+            File.WriteAllText(strSettings, "<PTZRemoteSettings>")
+            oMain.strOptionsFileName = strSettings
+            Assert.False(New VGPTZRemote.PTZRemote_Settings().Load(oMain))
         End Using
     End Sub
 
