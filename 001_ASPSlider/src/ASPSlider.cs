@@ -25,9 +25,12 @@ namespace ASPSlider
 
 		private void Page_Load(object sender, System.EventArgs e)
 		{
-			// Falls back to a 200px width when none is set. This does not set tbl_width.
+			// Falls back to a 200px width when none is set, and takes the pixel count from it
+			// when SliderWidth was not set.
 			if(tblMain.Width=="")
 				tblMain.Width="200px";
+			if(tbl_width==0)
+				tbl_width=UnitStrToInt(tblMain.Width);
 			if(this.ViewState["currentValue"]==null)
 				this.ViewState["currentValue"]=int.MinValue;
 
