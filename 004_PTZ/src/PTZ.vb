@@ -33,7 +33,7 @@ Public Module PTZ
     Public bPTZDaylightSavings As Boolean = False
 
     'Logging
-    Public objLogFileHandle As String = "LOG"
+    Public objLogFileLock As String = "LOG"
     Public strLogFilePath As String = "PTZPROLOG"
     Public strLastIP As String = "127.0.0.1"
     Public bLogEnable As Boolean = True
@@ -132,7 +132,7 @@ Public Module PTZ
         If bLogEnable = True Then
             ' All WriteLog callers lock the same string object, so only one thread at a time opens
             ' and appends to the log file.
-            SyncLock objLogFileHandle
+            SyncLock objLogFileLock
                 ' Any failure here, including a file that cannot be opened, drops the entry
                 ' without raising to the caller.
                 Try
@@ -147,9 +147,8 @@ Public Module PTZ
                     strRequiredFile = strLogFilePath + "-" + strHeader + ".TXT"
                     ' open the file
                     Dim tsLogFileTextStream As Scripting.TextStream
-                    ' Mode 8 is ForAppending. The create flag True makes the file on the first
-                    ' write of a new day or week.
-                    tsLogFileTextStream = fsoLogFileSystemObject.OpenTextFile(strRequiredFile, 8, True)
+                    ' The create flag True makes the file on the first write of a new day or week.
+                    tsLogFileTextStream = fsoLogFileSystemObject.OpenTextFile(strRequiredFile, Scripting.IOMode.ForAppending, True)
                     Dim strIP As String = ""
                     If bIncludeIP = True Then
                         strIP = strLastIP
@@ -189,7 +188,7 @@ Public Module PTZ
         ' Nothing, because UBound throws on it.
         nNumBytes = UBound(oItem.arrData) + 1
 
-        SerialWrapper.Write1(se, oItem.arrData, nNumBytes, IntPtr.Zero, IntPtr.Zero, 800000)
+        SerialWrapper.Write(se, oItem.arrData, nNumBytes, IntPtr.Zero, IntPtr.Zero, 800000)
 
         SerialWrapper.Close(se)
         SerialWrapper.DeleteSerial(se)
@@ -200,10 +199,10 @@ Public Module PTZ
 
     End Sub
     Public Function GetMajorVersion() As String
-        Return "1"
+        Return PTZConstants.PTZMAJORVERSION
     End Function
     Public Function GetMinorVersion() As String
-        Return "16"
+        Return PTZConstants.PTZMINORVERSION
     End Function
     ''' <summary>
     ''' PTZ_Settings.Load swallows its own errors and returns False. A missing or unreadable file
@@ -267,7 +266,7 @@ Public Class SerialWrapper
     Public Shared Function SetupReadTimeouts(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?GetBaudrate@CSerial@@UAE?AW4EBaudrate@1@XZ", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function GetBaudrate1(ByVal this As IntPtr, ByVal s As String) As Integer
+    Public Shared Function GetBaudrate(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?GetDataBits@CSerial@@UAE?AW4EDataBits@1@XZ", CallingConvention:=CallingConvention.ThisCall)>
     Public Shared Function GetDataBits(ByVal this As IntPtr, ByVal s As String) As Integer
@@ -288,10 +287,10 @@ Public Class SerialWrapper
     Public Shared Function GetHandshaking(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?Write@CSerial@@UAEJPBXIPAKPAU_OVERLAPPED@@K@Z", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Write1(ByVal this As IntPtr, ByVal arrData() As Byte, ByVal nLen As Integer, ByVal pdwWritten As IntPtr, ByVal lpOverlapped As IntPtr, ByVal dwTimeout As Integer) As Integer
+    Public Shared Function Write(ByVal this As IntPtr, ByVal arrData() As Byte, ByVal nLen As Integer, ByVal pdwWritten As IntPtr, ByVal lpOverlapped As IntPtr, ByVal dwTimeout As Integer) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?Write@CSerial@@UAEJPBDPAKPAU_OVERLAPPED@@K@Z", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Write2(ByVal this As IntPtr, ByVal pString As String, ByVal pdwWritten As IntPtr, ByVal lpOverlapped As IntPtr, ByVal dwTimeout As Integer) As Integer
+    Public Shared Function Write(ByVal this As IntPtr, ByVal pString As String, ByVal pdwWritten As IntPtr, ByVal lpOverlapped As IntPtr, ByVal dwTimeout As Integer) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="?Read@CSerial@@UAEJPAXIPAKPAU_OVERLAPPED@@K@Z", CallingConvention:=CallingConvention.ThisCall)>
     Public Shared Function Read(ByVal this As IntPtr, ByVal s As String) As Integer
@@ -321,19 +320,19 @@ Public Class SerialWrapper
     Public Shared Function GetRLSD(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="??0CSerial@@QAE@XZ", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Serial1(ByVal this As IntPtr, ByVal s As String) As Integer
+    Public Shared Function Construct(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="??_GCSerial@@UAEPAXI@Z", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Serial2(ByVal this As IntPtr, ByVal s As String) As Integer
+    Public Shared Function ScalarDeletingDestructor(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="??_ECSerial@@UAEPAXI@Z", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Serial3(ByVal this As IntPtr, ByVal s As String) As Integer
+    Public Shared Function VectorDeletingDestructor(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="??1CSerial@@UAE@XZ", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Serial4(ByVal this As IntPtr, ByVal s As String) As Integer
+    Public Shared Function Destruct(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
     <DllImport("Serial.dll", EntryPoint:="??0CDCB@CSerial@@QAE@XZ", CallingConvention:=CallingConvention.ThisCall)>
-    Public Shared Function Serial5(ByVal this As IntPtr, ByVal s As String) As Integer
+    Public Shared Function ConstructDCB(ByVal this As IntPtr, ByVal s As String) As Integer
     End Function
 
 End Class
@@ -409,8 +408,6 @@ Public Class PTZ_Settings
 
             Catch exError As Exception
 
-                Dim dummy As Integer
-                dummy = 0
                 Return False
 
             End Try
@@ -456,8 +453,6 @@ Public Class PTZ_Settings
         Catch exError As Exception
 
             ' Handle exception here
-            Dim dummy As Integer
-            dummy = 0
             If objFileStream IsNot Nothing Then objFileStream.Close()
             Return False
 
