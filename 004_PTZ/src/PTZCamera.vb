@@ -78,10 +78,10 @@ Public Class PTZCamera
     ''' </summary>
     Public Function SendCommand(ByVal nCommand As Integer, ByVal strParameters As String, Optional ByVal bManualCommand As Boolean = False) As Boolean
         Dim nCameraAddress As Integer
-    Dim z As Integer
-    Dim zlen As Integer
-    Dim testnum As Integer
-    Dim strCHAR As String
+    Dim nCharPos As Integer
+    Dim nCharCount As Integer
+    Dim nDigit As Integer
+    Dim strDigit As String
         Dim nNumber As Integer
     Dim oP_lsF As Pelco.P.LensSpeed
         Dim oP_lsZ As Pelco.P.LensSpeed
@@ -103,32 +103,32 @@ Public Class PTZCamera
             bCommand = True
             strCommand = ""
             Select Case nCommand
-                Case 0 : strCommand = "STOP"
-                Case 1 : strCommand = "PANLEFT"
-                Case 2 : strCommand = "PANRIGHT"
-                Case 3 : strCommand = "TILTUP"
-                Case 4 : strCommand = "TILTDOWN"
-                Case 5 : strCommand = "ZOOMIN"
-                Case 6 : strCommand = "ZOOMOUT"
-                Case 7 : strCommand = "IRISOPEN"
-                Case 8 : strCommand = "IRISCLOSE"
-                Case 9 : strCommand = "FOCUSNEAR"
-                Case 10 : strCommand = "FOCUSFAR"
-                Case 11 : strCommand = "FLIP"
-                Case 12 : strCommand = "STARTPATTERN"
-                Case 13 : strCommand = "STOPPATTERN"
-                Case 14 : strCommand = "RUNPATTERN"
-                Case 15 : strCommand = "PROGRAM"
-                Case 16 : strCommand = "SETPRESET"
-                Case 17 : strCommand = "CALLPRESET"
-                Case 18 : strCommand = "CLEARPRESET"
-                Case 20 : strCommand = "CURSORUP"
-                Case 21 : strCommand = "CURSORDOWN"
-                Case 22 : strCommand = "CURSORLEFT"
-                Case 23 : strCommand = "CURSORRIGHT"
-                Case 24 : strCommand = "OSD"
-                Case 26 : strCommand = "ENTER"
-                Case 27 : strCommand = "ESCAPE"
+                Case PTZConstants.PTZSTOP : strCommand = "STOP"
+                Case PTZConstants.PTZPANLEFT : strCommand = "PANLEFT"
+                Case PTZConstants.PTZPANRIGHT : strCommand = "PANRIGHT"
+                Case PTZConstants.PTZTILTUP : strCommand = "TILTUP"
+                Case PTZConstants.PTZTILTDOWN : strCommand = "TILTDOWN"
+                Case PTZConstants.PTZZOOMIN : strCommand = "ZOOMIN"
+                Case PTZConstants.PTZZOOMOUT : strCommand = "ZOOMOUT"
+                Case PTZConstants.PTZIRISOPEN : strCommand = "IRISOPEN"
+                Case PTZConstants.PTZIRISCLOSE : strCommand = "IRISCLOSE"
+                Case PTZConstants.PTZFOCUSNEAR : strCommand = "FOCUSNEAR"
+                Case PTZConstants.PTZFOCUSFAR : strCommand = "FOCUSFAR"
+                Case PTZConstants.PTZFLIP : strCommand = "FLIP"
+                Case PTZConstants.PTZSTARTPATTERN : strCommand = "STARTPATTERN"
+                Case PTZConstants.PTZSTOPPATTERN : strCommand = "STOPPATTERN"
+                Case PTZConstants.PTZRUNPATTERN : strCommand = "RUNPATTERN"
+                Case PTZConstants.PTZPROGRAM : strCommand = "PROGRAM"
+                Case PTZConstants.PTZSETPRESET : strCommand = "SETPRESET"
+                Case PTZConstants.PTZCALLPRESET : strCommand = "CALLPRESET"
+                Case PTZConstants.PTZCLEARPRESET : strCommand = "CLEARPRESET"
+                Case PTZConstants.PTZCURSORUP : strCommand = "CURSORUP"
+                Case PTZConstants.PTZCURSORDOWN : strCommand = "CURSORDOWN"
+                Case PTZConstants.PTZCURSORLEFT : strCommand = "CURSORLEFT"
+                Case PTZConstants.PTZCURSORRIGHT : strCommand = "CURSORRIGHT"
+                Case PTZConstants.PTZMENUIN : strCommand = "OSD"
+                Case PTZConstants.PTZENTER : strCommand = "ENTER"
+                Case PTZConstants.PTZESCAPE : strCommand = "ESCAPE"
             End Select
             ' For a command number with no name in the list above, the entry is still written,
             ' with an empty Command value.
@@ -142,27 +142,27 @@ Public Class PTZCamera
         ' Protocol 1 uses oCamP, 2 uses oCamD and 3 uses oCamC. Any other value sends nothing and
         ' still returns True.
         Select Case nDeviceProtocol
-            Case 1
+            Case PTZConstants.PROTOCOLPELCOP
                 Select Case nCommand
-                    Case 0
+                    Case PTZConstants.PTZSTOP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 1
+                    Case PTZConstants.PTZPANLEFT
                         ' strParameters is the pan speed here. An empty or non-numeric value makes
                         ' CInt throw.
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraPan(nCameraAddress, Pelco.P.Pan.Panleft, CInt(strParameters)))
                         ' When bSendStop is set, the stop follows right away, so the move lasts
                         ' only as long as the camera takes to act on one message.
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 2
+                    Case PTZConstants.PTZPANRIGHT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraPan(nCameraAddress, Pelco.P.Pan.Panright, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 3
+                    Case PTZConstants.PTZTILTUP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraTilt(nCameraAddress, Pelco.P.Tilt.Tiltup, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 4
+                    Case PTZConstants.PTZTILTDOWN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraTilt(nCameraAddress, Pelco.P.Tilt.Tiltdown, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 5
+                    Case PTZConstants.PTZZOOMIN
                         ' For zoom and focus, strParameters is a lens speed index from 0 to 3,
                         ' not a pan-style speed.
                         nNumber = CInt(strParameters)
@@ -174,7 +174,7 @@ Public Class PTZCamera
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraZoom(nCameraAddress, Pelco.P.Zoom.Zoomin))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 6
+                    Case PTZConstants.PTZZOOMOUT
                         nNumber = CInt(strParameters)
 
                         oP_lsZ = GetPelcoPLensSpeed(nNumber)
@@ -182,90 +182,90 @@ Public Class PTZCamera
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraZoom(nCameraAddress, Pelco.P.Zoom.Zoomout))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 7
+                    Case PTZConstants.PTZIRISOPEN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisopen))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 8
+                    Case PTZConstants.PTZIRISCLOSE
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisclose))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 9
+                    Case PTZConstants.PTZFOCUSNEAR
                         oP_lsF = GetPelcoPLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.SetFocusLensSpeed(nCameraAddress, oP_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraFocus(nCameraAddress, Pelco.P.Focus.Focusnear))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 10
+                    Case PTZConstants.PTZFOCUSFAR
                         oP_lsF = GetPelcoPLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.SetFocusLensSpeed(nCameraAddress, oP_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraFocus(nCameraAddress, Pelco.P.Focus.Focusfar))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 11
+                    Case PTZConstants.PTZFLIP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Flip(nCameraAddress))
-                    Case 12
+                    Case PTZConstants.PTZSTARTPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Pattern(nCameraAddress, Pelco.P.PatternAction.startpat))
-                    Case 13
+                    Case PTZConstants.PTZSTOPPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Pattern(nCameraAddress, Pelco.P.PatternAction.endpat))
-                    Case 14
+                    Case PTZConstants.PTZRUNPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Pattern(nCameraAddress, Pelco.P.PatternAction.runpat))
-                    Case 15
+                    Case PTZConstants.PTZPROGRAM
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Preset(nCameraAddress, CByte(strParameters), Pelco.P.PresetAction.runpreset))
-                    Case 16
+                    Case PTZConstants.PTZSETPRESET
                         ' CByte throws an OverflowException for preset numbers below 0 or above
                         ' 255, and throws on non-numeric text.
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Preset(nCameraAddress, CByte(strParameters), Pelco.P.PresetAction.setpreset))
-                    Case 17
+                    Case PTZConstants.PTZCALLPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Preset(nCameraAddress, CByte(strParameters), Pelco.P.PresetAction.runpreset))
-                    Case 18
+                    Case PTZConstants.PTZCLEARPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Preset(nCameraAddress, CByte(strParameters), Pelco.P.PresetAction.clearpreset))
-                    Case 20
+                    Case PTZConstants.PTZCURSORUP
                         ' On protocols 1 and 2 there is no separate cursor message. Cursor up and
                         ' down are sent as focus near and far, and cursor left and right as iris
                         ' close and open. Each is always followed by a stop, whatever bSendStop
                         ' says.
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraFocus(nCameraAddress, Pelco.P.Focus.Focusnear))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 21
+                    Case PTZConstants.PTZCURSORDOWN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraFocus(nCameraAddress, Pelco.P.Focus.Focusfar))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 22
+                    Case PTZConstants.PTZCURSORLEFT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisclose))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 23
+                    Case PTZConstants.PTZCURSORRIGHT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisopen))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 24
+                    Case PTZConstants.PTZMENUIN
                         ' On protocols 1 and 2 the on-screen menu is opened by a set-preset
                         ' message with this fixed number. Changing the number changes what the
                         ' camera does.
-                        PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Preset(nCameraAddress, CByte("95"), Pelco.P.PresetAction.setpreset))
+                        PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.Preset(nCameraAddress, 95, Pelco.P.PresetAction.setpreset))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 26
+                    Case PTZConstants.PTZENTER
                         ' Enter is sent as iris open plus stop on protocols 1 and 2.
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisopen))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
-                    Case 27
+                    Case PTZConstants.PTZESCAPE
                         ' Escape is sent as iris close, then iris open, then stop. The order of
                         ' these three messages matters.
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisclose))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraIrisSwitch(nCameraAddress, Pelco.P.Iris.Irisopen))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamP.CameraStop(nCameraAddress))
                 End Select
-            Case 2
+            Case PTZConstants.PROTOCOLPELCOD
                 Select Case nCommand
-                    Case 0
+                    Case PTZConstants.PTZSTOP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 1
+                    Case PTZConstants.PTZPANLEFT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraPan(nCameraAddress, Pelco.D.Pan.Panleft, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 2
+                    Case PTZConstants.PTZPANRIGHT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraPan(nCameraAddress, Pelco.D.Pan.Panright, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 3
+                    Case PTZConstants.PTZTILTUP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraTilt(nCameraAddress, Pelco.D.Tilt.Tiltup, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 4
+                    Case PTZConstants.PTZTILTDOWN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraTilt(nCameraAddress, Pelco.D.Tilt.Tiltdown, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 5
+                    Case PTZConstants.PTZZOOMIN
                         nNumber = CInt(strParameters)
 
                         oD_lsZ = GetPelcoDLensSpeed(nNumber)
@@ -273,7 +273,7 @@ Public Class PTZCamera
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraZoom(nCameraAddress, Pelco.D.Zoom.Zoomin))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 6
+                    Case PTZConstants.PTZZOOMOUT
                         nNumber = CInt(strParameters)
 
                         oD_lsZ = GetPelcoDLensSpeed(nNumber)
@@ -281,77 +281,77 @@ Public Class PTZCamera
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraZoom(nCameraAddress, Pelco.D.Zoom.Zoomout))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 7
+                    Case PTZConstants.PTZIRISOPEN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisopen))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 8
+                    Case PTZConstants.PTZIRISCLOSE
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisclose))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 9
+                    Case PTZConstants.PTZFOCUSNEAR
                         oD_lsF = GetPelcoDLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.SetFocusLensSpeed(nCameraAddress, oD_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraFocus(nCameraAddress, Pelco.D.Focus.Focusnear))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 10
+                    Case PTZConstants.PTZFOCUSFAR
                         oD_lsF = GetPelcoDLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.SetFocusLensSpeed(nCameraAddress, oD_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraFocus(nCameraAddress, Pelco.D.Focus.Focusfar))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 11 : PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Flip(nCameraAddress))
-                    Case 12
+                    Case PTZConstants.PTZFLIP : PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Flip(nCameraAddress))
+                    Case PTZConstants.PTZSTARTPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Pattern(nCameraAddress, Pelco.D.PatternAction.startpat))
-                    Case 13
+                    Case PTZConstants.PTZSTOPPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Pattern(nCameraAddress, Pelco.D.PatternAction.endpat))
-                    Case 14
+                    Case PTZConstants.PTZRUNPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Pattern(nCameraAddress, Pelco.D.PatternAction.runpat))
-                    Case 15
+                    Case PTZConstants.PTZPROGRAM
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Preset(nCameraAddress, CByte(strParameters), Pelco.D.PresetAction.runpreset))
-                    Case 16
+                    Case PTZConstants.PTZSETPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Preset(nCameraAddress, CByte(strParameters), Pelco.D.PresetAction.setpreset))
-                    Case 17
+                    Case PTZConstants.PTZCALLPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Preset(nCameraAddress, CByte(strParameters), Pelco.D.PresetAction.runpreset))
-                    Case 18
+                    Case PTZConstants.PTZCLEARPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Preset(nCameraAddress, CByte(strParameters), Pelco.D.PresetAction.clearpreset))
-                    Case 20
+                    Case PTZConstants.PTZCURSORUP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraFocus(nCameraAddress, Pelco.D.Focus.Focusnear))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 21
+                    Case PTZConstants.PTZCURSORDOWN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraFocus(nCameraAddress, Pelco.D.Focus.Focusfar))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 22
+                    Case PTZConstants.PTZCURSORLEFT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisclose))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 23
+                    Case PTZConstants.PTZCURSORRIGHT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisopen))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 24
-                        PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Preset(nCameraAddress, CByte("95"), Pelco.D.PresetAction.setpreset))
+                    Case PTZConstants.PTZMENUIN
+                        PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.Preset(nCameraAddress, 95, Pelco.D.PresetAction.setpreset))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                    Case 26
+                    Case PTZConstants.PTZENTER
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisopen))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
-                   Case 27
+                   Case PTZConstants.PTZESCAPE
                     PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisclose))
                     PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraIrisSwitch(nCameraAddress, Pelco.D.Iris.Irisopen))
                     PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamD.CameraStop(nCameraAddress))
                 End Select
-            Case 3
+            Case PTZConstants.PROTOCOLCTNCOM
                 Select Case nCommand
-                    Case 0
+                    Case PTZConstants.PTZSTOP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 1
+                    Case PTZConstants.PTZPANLEFT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraPan(nCameraAddress, Pelco.CTN.Pan.Panleft, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 2
+                    Case PTZConstants.PTZPANRIGHT
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraPan(nCameraAddress, Pelco.CTN.Pan.Panright, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 3
+                    Case PTZConstants.PTZTILTUP
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraTilt(nCameraAddress, Pelco.CTN.Tilt.Tiltup, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 4
+                    Case PTZConstants.PTZTILTDOWN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraTilt(nCameraAddress, Pelco.CTN.Tilt.Tiltdown, CInt(strParameters)))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 5
+                    Case PTZConstants.PTZZOOMIN
 
                         nNumber = CInt(strParameters)
 
@@ -361,7 +361,7 @@ Public Class PTZCamera
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraZoom(nCameraAddress, Pelco.CTN.Zoom.Zoomin))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 6
+                    Case PTZConstants.PTZZOOMOUT
 
                         nNumber = CInt(strParameters)
 
@@ -371,36 +371,36 @@ Public Class PTZCamera
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraZoom(nCameraAddress, Pelco.CTN.Zoom.Zoomout))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 7
+                    Case PTZConstants.PTZIRISOPEN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraIrisSwitch(nCameraAddress, Pelco.CTN.Iris.Irisopen))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 8
+                    Case PTZConstants.PTZIRISCLOSE
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraIrisSwitch(nCameraAddress, Pelco.CTN.Iris.Irisclose))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 9
+                    Case PTZConstants.PTZFOCUSNEAR
 
                         oC_lsF = GetCTNCOMLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.SetFocusLensSpeed(nCameraAddress, oC_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraFocus(nCameraAddress, Pelco.CTN.Focus.Focusnear))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 10
+                    Case PTZConstants.PTZFOCUSFAR
 
                         oC_lsF = GetCTNCOMLensSpeed(CInt(strParameters))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.SetFocusLensSpeed(nCameraAddress, oC_lsF))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraFocus(nCameraAddress, Pelco.CTN.Focus.Focusfar))
                         If bSendStop = True Then PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CameraStop(nCameraAddress))
-                    Case 11 : PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Flip(nCameraAddress))
-                    Case 12
+                    Case PTZConstants.PTZFLIP : PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Flip(nCameraAddress))
+                    Case PTZConstants.PTZSTARTPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Pattern(nCameraAddress, Pelco.CTN.PatternAction.startpat))
-                    Case 13
+                    Case PTZConstants.PTZSTOPPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Pattern(nCameraAddress, Pelco.CTN.PatternAction.endpat))
-                    Case 14
+                    Case PTZConstants.PTZRUNPATTERN
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Pattern(nCameraAddress, Pelco.CTN.PatternAction.runpat))
-                    Case 15
+                    Case PTZConstants.PTZPROGRAM
                         ' On protocol 3, command 15 opens the menu, the same as command 24. It
                         ' does not run a preset here.
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.MenuIn(nCameraAddress))
-                    Case 16
+                    Case PTZConstants.PTZSETPRESET
 
                         ' Protocol 3 first sends the set-preset message and then types the number
                         ' on the keypad. CByte runs first, so a value above 255 throws before any
@@ -409,37 +409,37 @@ Public Class PTZCamera
 
                         ' This walks strParameters one character at a time (Mid$ is 1-based).
                         ' Example: "12" sends digit 1, then digit 2, then Enter and Escape.
-                        z = 1
-                        zlen = Len(strParameters)
-                        While z <= zlen
-                            strCHAR = Mid$(strParameters, z, 1)
+                        nCharPos = 1
+                        nCharCount = Len(strParameters)
+                        While nCharPos <= nCharCount
+                            strDigit = Mid$(strParameters, nCharPos, 1)
                             ' Every character must be a digit. A space or sign makes CInt throw
                             ' partway through, after some digits have already been sent.
-                            testnum = CInt(strCHAR)
+                            nDigit = CInt(strDigit)
 
-                            Select Case testnum
+                            Select Case nDigit
                                 Case 1
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(1)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 1))
                                 Case 2
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(2)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 2))
                                 Case 3
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(3)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 3))
                                 Case 4
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(4)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 4))
                                 Case 5
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(5)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 5))
                                 Case 6
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(6)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 6))
                                 Case 7
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(7)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 7))
                                 Case 8
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(8)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 8))
                                 Case 9
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(9)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 9))
                                 Case 0
-                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(0)))
+                                    PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 0))
                             End Select
-                            z = z + 1
+                            nCharPos = nCharPos + 1
                         End While
 
                         ' Enter confirms the typed number and Escape closes the menu, so they must
@@ -447,62 +447,62 @@ Public Class PTZCamera
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Enter(nCameraAddress))
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Escape(nCameraAddress))
 
-                    Case 17
+                    Case PTZConstants.PTZCALLPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Preset(nCameraAddress, CByte(strParameters), Pelco.CTN.PresetAction.runpreset))
-                    Case 18
+                    Case PTZConstants.PTZCLEARPRESET
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Preset(nCameraAddress, CByte(strParameters), Pelco.CTN.PresetAction.clearpreset))
 
 
-                    Case 20
+                    Case PTZConstants.PTZCURSORUP
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CursorUp(nCameraAddress))
-                    Case 21
+                    Case PTZConstants.PTZCURSORDOWN
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CursorDown(nCameraAddress))
-                    Case 22
+                    Case PTZConstants.PTZCURSORLEFT
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CursorLeft(nCameraAddress))
 
-                    Case 23
+                    Case PTZConstants.PTZCURSORRIGHT
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.CursorRight(nCameraAddress))
 
-                    Case 24
+                    Case PTZConstants.PTZMENUIN
                       PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.MenuIn(nCameraAddress))
-                    Case 26
+                    Case PTZConstants.PTZENTER
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Enter(nCameraAddress))
 
-                    Case 27
+                    Case PTZConstants.PTZESCAPE
 
                         PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.Escape(nCameraAddress))
 
                     ' This is a single keypad digit. Values 0-9 send that digit, other numbers
                     ' send nothing, and non-numeric text throws.
-                    Case 28
+                    Case PTZConstants.PTZALPHANUMERIC
 
                         Select Case CInt(strParameters)
 
                             Case 1
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(1)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 1))
                             Case 2
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(2)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 2))
                             Case 3
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(3)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 3))
                             Case 4
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(4)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 4))
                             Case 5
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(5)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 5))
                             Case 6
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(6)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 6))
                             Case 7
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(7)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 7))
                             Case 8
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(8)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 8))
                             Case 9
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(9)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 9))
                             Case 0
-                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, CByte(0)))
+                                PTZ.SendCommand(nComPort, nBaudRate, nDataBits, nParity, nStopBits, oCamC.AlphaNumeric(nCameraAddress, 0))
                             End Select
 
                 End Select
@@ -614,17 +614,17 @@ Public Class PTZCamera
     ''' </summary>
     Private Sub SetSpeedRanges()
         Select Case nDeviceProtocol
-            Case 1
+            Case PTZConstants.PROTOCOLPELCOP
                 nPanSpeed = 63
                 nTiltSpeed = 63
                 nZoomSpeed = 3
                 nFocusSpeed = 3
-            Case 2
+            Case PTZConstants.PROTOCOLPELCOD
                 nPanSpeed = 255
                 nTiltSpeed = 63
                 nZoomSpeed = 3
                 nFocusSpeed = 3
-            Case 3
+            Case PTZConstants.PROTOCOLCTNCOM
                 nPanSpeed = 100
                 nTiltSpeed = 100
                 nZoomSpeed = 3
@@ -682,7 +682,6 @@ Public Class PTZCamera
     ''' </summary>
     Public Function SetPreset(ByVal nParmPreset As Integer, ByVal strParmName As String) As Boolean
     Dim i As Integer
-    Dim nRet As Integer
         For i = 0 To arrPresets.Count - 1
             ' This compares by numeric value, so every stored strPreset must parse as an integer
             ' or CInt throws.
@@ -694,7 +693,7 @@ Public Class PTZCamera
         Next
         ' A new preset gets default dwell "5" and speed "100" (constructor order: name, preset,
         ' dwell, speed, as used in Load).
-        nRet = arrPresets.Add(New PTZPreset(strParmName, CStr(nParmPreset), "5", "100"))
+        arrPresets.Add(New PTZPreset(strParmName, CStr(nParmPreset), "5", "100"))
         Return True
     End Function
 
@@ -766,48 +765,48 @@ Public Class PTZCamera
     ''' This is nested in PTZCamera so it can read the private strOptionsFileName.
     ''' </summary>
     Public Class PTZCamera_Settings
-        Public Function Save(ByRef objRem As PTZCamera) As Boolean
+        Public Function Save(ByRef objCamera As PTZCamera) As Boolean
             Dim objSaveSettings As PTZCameraSettings
             Try
             Dim objSerializer As XmlSerializer
                 Dim objStream As StreamWriter
             Dim i As Integer
-            Dim objTemp1 As PTZPreset
-            Dim objTemp2 As CameraPreset
+            Dim objPreset As PTZPreset
+            Dim objCameraPreset As CameraPreset
                 objSerializer = New XmlSerializer(GetType(PTZCameraSettings))
                 ' The file name is relative, so it resolves against the process's current
                 ' directory. An existing file is overwritten.
-                objStream = New StreamWriter(objRem.strOptionsFileName)
+                objStream = New StreamWriter(objCamera.strOptionsFileName)
                 objSaveSettings = New PTZCameraSettings
-                objSaveSettings.DeviceID = objRem.strDeviceID
+                objSaveSettings.DeviceID = objCamera.strDeviceID
                 ' Numbers and Booleans are converted to text here. Load needs that text to convert
                 ' back.
-                objSaveSettings.DeviceProtocol = objRem.nDeviceProtocol
-                objSaveSettings.ComPort = objRem.nComPort
-                objSaveSettings.BaudRate = objRem.nBaudRate
-                objSaveSettings.DataBits = objRem.nDataBits
-                objSaveSettings.Parity = objRem.nParity
-                objSaveSettings.StopBits = objRem.nStopBits
-                objSaveSettings.Name = objRem.strName
-                objSaveSettings.Description = objRem.strDescription
-                objSaveSettings.Active = objRem.bActive
-                objSaveSettings.SendStop = objRem.bSendStop
-                objSaveSettings.AutoHomeEnable = objRem.bAutoHomeEnable
-                objSaveSettings.AutoHomeDelay = objRem.nAutoHomeDelay
-                objSaveSettings.AutoHomeAction = objRem.nAutoHomeAction
-                objSaveSettings.AutoHomeParameters = objRem.strAutoHomeParameters
-                objSaveSettings.Locked = objRem.bLocked
+                objSaveSettings.DeviceProtocol = objCamera.nDeviceProtocol
+                objSaveSettings.ComPort = objCamera.nComPort
+                objSaveSettings.BaudRate = objCamera.nBaudRate
+                objSaveSettings.DataBits = objCamera.nDataBits
+                objSaveSettings.Parity = objCamera.nParity
+                objSaveSettings.StopBits = objCamera.nStopBits
+                objSaveSettings.Name = objCamera.strName
+                objSaveSettings.Description = objCamera.strDescription
+                objSaveSettings.Active = objCamera.bActive
+                objSaveSettings.SendStop = objCamera.bSendStop
+                objSaveSettings.AutoHomeEnable = objCamera.bAutoHomeEnable
+                objSaveSettings.AutoHomeDelay = objCamera.nAutoHomeDelay
+                objSaveSettings.AutoHomeAction = objCamera.nAutoHomeAction
+                objSaveSettings.AutoHomeParameters = objCamera.strAutoHomeParameters
+                objSaveSettings.Locked = objCamera.bLocked
                 ' Presets are copied field by field into CameraPreset, because the serializer is
                 ' declared for that type and not PTZPreset.
                 objSaveSettings.Presets = New System.Collections.ArrayList
-                For i = 0 To objRem.arrPresets.Count - 1
-                    objTemp1 = CType(objRem.arrPresets.Item(i), PTZPreset)
-                    objTemp2 = New CameraPreset
-                    objTemp2.Dwell = objTemp1.strDwell
-                    objTemp2.Name = objTemp1.strName
-                    objTemp2.Preset = objTemp1.strPreset
-                    objTemp2.Speed = objTemp1.strSpeed
-                    objSaveSettings.Presets.Add(objTemp2)
+                For i = 0 To objCamera.arrPresets.Count - 1
+                    objPreset = CType(objCamera.arrPresets.Item(i), PTZPreset)
+                    objCameraPreset = New CameraPreset
+                    objCameraPreset.Dwell = objPreset.strDwell
+                    objCameraPreset.Name = objPreset.strName
+                    objCameraPreset.Preset = objPreset.strPreset
+                    objCameraPreset.Speed = objPreset.strSpeed
+                    objSaveSettings.Presets.Add(objCameraPreset)
                 Next
                 ' Serialization happens only after every field and preset has been copied. Writing
                 ' earlier would store a partial settings object.
@@ -820,47 +819,47 @@ Public Class PTZCamera
         End Function
 
         ''' <summary>
-        ''' Returns False on any error. If the file is missing, nothing in objRem changes, because
+        ''' Returns False on any error. If the file is missing, nothing in objCamera changes, because
         ''' the open fails before any assignment.
         ''' </summary>
-        Public Function Load(ByRef objRem As PTZCamera) As Boolean
+        Public Function Load(ByRef objCamera As PTZCamera) As Boolean
             Dim objStream As FileStream = Nothing
             Try
             Dim objSettings As PTZCameraSettings
             Dim i As Integer
-            Dim objTemp1 As CameraPreset
-            Dim objTemp2 As PTZPreset
-                objStream = New FileStream(objRem.strOptionsFileName, FileMode.Open)
+            Dim objCameraPreset As CameraPreset
+            Dim objPreset As PTZPreset
+                objStream = New FileStream(objCamera.strOptionsFileName, FileMode.Open)
             Dim objSerializer As New XmlSerializer(GetType(PTZCameraSettings))
                 ' Each assignment below converts text back to the member's type. Text that does
                 ' not convert throws partway through, leaving the earlier members already
                 ' overwritten and the later ones unchanged.
                 objSettings = CType(objSerializer.Deserialize(objStream), PTZCameraSettings)
-                objRem.strDeviceID = objSettings.DeviceID
+                objCamera.strDeviceID = objSettings.DeviceID
                 ' nDeviceProtocol can change here, but the speed limits from SetSpeedRanges are
                 ' not recomputed.
-                objRem.nDeviceProtocol = objSettings.DeviceProtocol
-                objRem.nComPort = objSettings.ComPort
-                objRem.nBaudRate = objSettings.BaudRate
-                objRem.nDataBits = objSettings.DataBits
-                objRem.nParity = objSettings.Parity
-                objRem.nStopBits = objSettings.StopBits
-                objRem.strName = objSettings.Name
-                objRem.strDescription = objSettings.Description
-                objRem.bActive = objSettings.Active
-                objRem.bSendStop = objSettings.SendStop
-                objRem.bAutoHomeEnable = objSettings.AutoHomeEnable
-                objRem.nAutoHomeDelay = objSettings.AutoHomeDelay
-                objRem.nAutoHomeAction = objSettings.AutoHomeAction
-                objRem.strAutoHomeParameters = objSettings.AutoHomeParameters
-                objRem.bLocked = objSettings.Locked
+                objCamera.nDeviceProtocol = objSettings.DeviceProtocol
+                objCamera.nComPort = objSettings.ComPort
+                objCamera.nBaudRate = objSettings.BaudRate
+                objCamera.nDataBits = objSettings.DataBits
+                objCamera.nParity = objSettings.Parity
+                objCamera.nStopBits = objSettings.StopBits
+                objCamera.strName = objSettings.Name
+                objCamera.strDescription = objSettings.Description
+                objCamera.bActive = objSettings.Active
+                objCamera.bSendStop = objSettings.SendStop
+                objCamera.bAutoHomeEnable = objSettings.AutoHomeEnable
+                objCamera.nAutoHomeDelay = objSettings.AutoHomeDelay
+                objCamera.nAutoHomeAction = objSettings.AutoHomeAction
+                objCamera.strAutoHomeParameters = objSettings.AutoHomeParameters
+                objCamera.bLocked = objSettings.Locked
                 ' The presets in memory are replaced completely, not merged, with those from the
                 ' file, in file order.
-                objRem.arrPresets.Clear()
+                objCamera.arrPresets.Clear()
                 For i = 0 To objSettings.Presets.Count - 1
-                    objTemp1 = CType(objSettings.Presets.Item(i), CameraPreset)
-                    objTemp2 = New PTZPreset(objTemp1.Name, objTemp1.Preset, objTemp1.Dwell, objTemp1.Speed)
-                    objRem.arrPresets.Add(objTemp2)
+                    objCameraPreset = CType(objSettings.Presets.Item(i), CameraPreset)
+                    objPreset = New PTZPreset(objCameraPreset.Name, objCameraPreset.Preset, objCameraPreset.Dwell, objCameraPreset.Speed)
+                    objCamera.arrPresets.Add(objPreset)
                 Next
                 objStream.Close()
             Catch ex As Exception
