@@ -219,8 +219,7 @@ Public Class PTZPatrol
     End Sub
     '-------------------------------------------
     Public Function SetPreset(ByVal nParmPreset As Integer, ByVal strParmName As String) As Boolean
-        Dim pos, new_element, end_pos As Integer
-        Dim bFound As Boolean
+        Dim pos, end_pos As Integer
 
         end_pos = (arrPresets.Count - 1)
         For pos = 0 To end_pos
@@ -228,7 +227,7 @@ Public Class PTZPatrol
                 If CInt(CType(arrPresets(pos), PTZPreset).strPreset) <> nParmPreset Then Return False
             End If
         Next
-        new_element = arrPresets.Add(New PTZPreset(strParmName, CStr(nParmPreset), "5", "100"))
+        arrPresets.Add(New PTZPreset(strParmName, CStr(nParmPreset), "5", "100"))
         Return True
     End Function
     '-------------------------------------------
@@ -248,7 +247,6 @@ Public Class PTZPatrol
     Public Function FindPresetbyPresetName(ByVal strParmName As String) As Integer
         Dim pos, end_pos As Integer
         Dim nLastFound As Integer = -1
-        Dim bFound As Boolean
 
         end_pos = (arrPresets.Count - 1)
         For pos = 0 To end_pos
@@ -263,7 +261,6 @@ Public Class PTZPatrol
     Public Function FindPresetbyPresetNumber(ByVal strParmNumber As String) As Integer
         Dim pos, end_pos As Integer
         Dim nLastFound As Integer = -1
-        Dim bFound As Boolean
 
         end_pos = (arrPresets.Count - 1)
         For pos = 0 To end_pos
@@ -279,13 +276,13 @@ Public Class PTZPatrol
         Dim bMonday, bTuesday, bWednesday, bThursday, bFriday, bSaturday, bSunday As Boolean
         Dim bEnable As Boolean
         Dim nWeekDay, nYear, nMonth, nDay As Integer
-        Dim nToday, dActive, dInactive As Date
+        Dim dToday, dActive, dInactive As Date
         Dim objSunRiseSet As Class_SunRiseSet
         Dim nTriggerStart, nTriggerEnd As Integer
         Dim lActiveInactiveDiff As Long
 
         If Not bEnableSchedule Then Return False
-        nToday = Now
+        dToday = Now
         nYear = Year(Now)
         nMonth = Month(Now)
         nDay = Day(Now)
@@ -295,7 +292,7 @@ Public Class PTZPatrol
 
         ' With Monday as the first day, Weekday returns 1 for Monday through 7 for Sunday,
         ' which matches the bit order of nEnableDays.
-        nWeekDay = Weekday(nToday, FirstDayOfWeek.Monday)
+        nWeekDay = Weekday(dToday, FirstDayOfWeek.Monday)
         Select Case nWeekDay
             Case 1
                 If Not bMonday Then Return False
@@ -320,7 +317,7 @@ Public Class PTZPatrol
         objSunRiseSet.Longitude = PTZ.nPTZLongitude
         objSunRiseSet.TimeZone = PTZ.nPTZTimeZone
         objSunRiseSet.DaySavings = PTZ.bPTZDaylightSavings
-        objSunRiseSet.DateDay = nToday
+        objSunRiseSet.DateDay = dToday
         objSunRiseSet.CalculateSun()
         If bActiveFixed Then
             dActive = New Date(nYear, nMonth, nDay, nActiveHours, nActiveMinutes, 0)
@@ -370,8 +367,8 @@ Public Class PTZPatrol
             If lActiveInactiveDiff < 0 Then dInactive = DateAdd(DateInterval.DayOfYear, 1, dInactive)
         End If
 
-        nTriggerStart = DateDiff("s", nToday, dActive)
-        nTriggerEnd = DateDiff("s", nToday, dInactive)
+        nTriggerStart = DateDiff("s", dToday, dActive)
+        nTriggerEnd = DateDiff("s", dToday, dInactive)
 
         ' Both differences are in seconds from now. A start at or before now and an end at or
         ' after now make the schedule active.
@@ -488,7 +485,6 @@ Public Class PTZPatrol
     '-------------------------------------------
     Public Sub Test()
         ' test procedure with today's date
-        Dim valid As Boolean
         Dim nYear, nMonth, nDay As Integer
         Dim strSunRise, strSunSet, strModifier As String
 

@@ -7,7 +7,6 @@ Imports System.Xml
 ''' </summary>
 Public Class PTZPatrols
     Public arrPatrols As System.Collections.ArrayList
-    Dim m As Integer
     ''' <summary>
     ''' Built once when the type initializes, so a later change to strPathPrefix does not move
     ''' the file.
@@ -66,7 +65,6 @@ Public Class PTZPatrols
     Public Function FindPatrolByPatrolNameandCameraNumber(ByVal strParmPatrol As String, ByVal strParmCamera As String) As Integer
         Dim pos, end_pos As Integer
         Dim nLastFound As Integer = -1
-        Dim bFound As Boolean
 
         end_pos = (arrPatrols.Count - 1)
         For pos = 0 To end_pos
@@ -83,7 +81,6 @@ Public Class PTZPatrols
     Public Function FindPatrolByActiveStatusAndCameraNumber(ByVal strParmPatrol As String, ByVal strParmCamera As String) As Integer
         Dim pos, end_pos As Integer
         Dim nLastFound As Integer = -1
-        Dim bFound As Boolean
 
         ' First check for "open trigger" patrols (that is, a time driven trigger that currently has an
         ' open trigger condition
@@ -130,15 +127,12 @@ Public Class PTZPatrols
         Dim objFS As Scripting.FileSystemObject
         Dim objFile As Scripting.TextStream
         Dim strBuffer As String
-        Dim strTemp As String
 
         ' Each patrol becomes one CRLF-terminated line in list order.
         strBuffer = "" : end_pos = (arrPatrols.Count - 1)
         For pos = 0 To end_pos
-            strTemp = CType(arrPatrols(pos), PTZPatrol).Write
-            strBuffer = strBuffer & strTemp & vbCrLf
+            strBuffer = strBuffer & CType(arrPatrols(pos), PTZPatrol).Write & vbCrLf
         Next
-        Write = True
 
         objFS = New Scripting.FileSystemObject
         ' Creates the file if needed and overwrites it completely.
@@ -150,10 +144,8 @@ Public Class PTZPatrols
     '-------------------------------------------
     '-------------------------------------------
     Public Function Load() As Boolean
-        Dim loaded As Boolean
         Dim pset As New PatrolSettings
-        loaded = pset.Load(Me)
-        Return loaded
+        Return pset.Load(Me)
     End Function
     '-------------------------------------------
     Public Function ReadOLD() As Boolean

@@ -13,7 +13,6 @@ Public Class PTZCameras
     Public Shared strFileName As String = strPathPrefix + "VGPTZCAMS.XML"
     Public arrCameras As ArrayList
     Dim nMaxCameras As Integer = 32
-    Dim m As Integer
 
     Public Sub New()
         MyBase.New()
@@ -141,7 +140,6 @@ Public Class CameraSettings
             ' truncated.
             writer = New StreamWriter(PTZCameras.strFileName)
             tempCams = New Camera_Settings()
-            tempCams.Cameras = New CameraSetting(-1) {}
             ' Fixed at 32 slots. More cameras than that throw, and Save returns False. Slots past
             ' Count stay Nothing.
             tempCams.Cameras = New CameraSetting(nMaxCameras - 1) {}
@@ -293,17 +291,17 @@ Public Class PTZPreset
 
     Function Read(ByRef strTemp As String) As Boolean
         Dim strSeparator As String = ";"
-        Dim arrDevice() As String
-        arrDevice = Split(strTemp, strSeparator)
+        Dim arrFields() As String
+        arrFields = Split(strTemp, strSeparator)
         ' Fewer than four fields (UBound below 3) are rejected, and the fields stay unchanged.
         ' Fields after the fourth are ignored.
-        If (UBound(arrDevice) < 3) Then
+        If (UBound(arrFields) < 3) Then
             Return False
         End If
-        strName = arrDevice(0)
-        strPreset = arrDevice(1)
-        strDwell = arrDevice(2)
-        strSpeed = arrDevice(3)
+        strName = arrFields(0)
+        strPreset = arrFields(1)
+        strDwell = arrFields(2)
+        strSpeed = arrFields(3)
         Return True
     End Function
 End Class
