@@ -77,15 +77,15 @@ Public Class [Global]
                 If Len(ptzPatrol.strTriggerFileTime) > 0 Then
 
                     Dim nSec As Integer
-                    Dim stfe As DateTime
-                    Dim curLast As DateTime
+                    Dim dLastAccess As DateTime
+                    Dim dStoredAccess As DateTime
 
-                    stfe = System.IO.File.GetLastAccessTime(ptzPatrol.strTriggerFile)
-                    curLast = CDate(ptzPatrol.strTriggerFileTime)
+                    dLastAccess = System.IO.File.GetLastAccessTime(ptzPatrol.strTriggerFile)
+                    dStoredAccess = CDate(ptzPatrol.strTriggerFileTime)
                     ' A stored time of 10:00:00 and a file access at 10:00:05 give -5, which marks
                     ' the trigger pending. The time is kept as a string to whole seconds, so an
                     ' access within the same second does not trigger.
-                    nSec = DateDiff(DateInterval.Second, stfe, curLast)
+                    nSec = DateDiff(DateInterval.Second, dLastAccess, dStoredAccess)
 
                     If nSec < 0 Then
                         ptzPatrol.bTriggerPending = True
@@ -174,7 +174,7 @@ Public Class [Global]
                 If oCams.Item(i).bActive Then
                     Dim strPatrolFilter As String
 
-                    strPatrolFilter = CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters
+                    strPatrolFilter = oCams.Item(i).strAutoHomeParameters
                     Dim nIndex As Integer
                     ' Cameras are numbered from 1 for patrol lookups, while oCams is indexed from
                     ' 0. oCams(0) therefore matches patrols for camera 1.
@@ -183,15 +183,15 @@ Public Class [Global]
                         ' A camera with no pending command runs its active schedule at once. After
                         ' a command it waits until nIdleSecs reaches nAutoHomeDelay, for example
                         ' 30 ticks for a delay of 30.
-                        If (CType(oCams.Item(i), PTZ.PTZCamera).bCommand And CType(oCams.Item(i), PTZ.PTZCamera).nIdleSecs >= CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeDelay) Or Not CType(oCams.Item(i), PTZ.PTZCamera).bCommand Then
+                        If (oCams.Item(i).bCommand And oCams.Item(i).nIdleSecs >= oCams.Item(i).nAutoHomeDelay) Or Not oCams.Item(i).bCommand Then
                             Dim ptzPatrol As PTZ.PTZPatrol
                             ptzPatrol = oPatrols(nIndex)
-                            If ptzPatrol.UpdatePatrol(CType(oCams.Item(i), PTZ.PTZCamera).nIdleSecs) Then
+                            If ptzPatrol.UpdatePatrol(oCams.Item(i).nIdleSecs) Then
                                 If PTZ.PTZ.bLogPatrolPresets Then
                                     If ptzPatrol.bTriggerPending Then
-                                        PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "File Trigger-" & ptzPatrol.GetCommandDescriptionString(), False)
+                                        PTZ.PTZ.WriteLog(oCams.Item(i).strName, "File Trigger-" & ptzPatrol.GetCommandDescriptionString(), False)
                                     Else
-                                        PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "Active Schedule-" & ptzPatrol.GetCommandDescriptionString(), False)
+                                        PTZ.PTZ.WriteLog(oCams.Item(i).strName, "Active Schedule-" & ptzPatrol.GetCommandDescriptionString(), False)
                                     End If
                                 End If
 
@@ -204,28 +204,28 @@ Public Class [Global]
                             End If
                         End If
 
-                    ElseIf CType(oCams.Item(i), PTZ.PTZCamera).bAutoHomeEnable Then
-                        If Not CType(oCams.Item(i), PTZ.PTZCamera).bHomed And CType(oCams.Item(i), PTZ.PTZCamera).nIdleSecs >= CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeDelay Then
-                            Select Case CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeAction
+                    ElseIf oCams.Item(i).bAutoHomeEnable Then
+                        If Not oCams.Item(i).bHomed And oCams.Item(i).nIdleSecs >= oCams.Item(i).nAutoHomeDelay Then
+                            Select Case oCams.Item(i).nAutoHomeAction
                                 Case PTZ.PTZConstants.PTZAUTOHOMEPRESET
                                     If PTZ.PTZ.bLogAutoHome Then
-                                        PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome Call Preset-" & CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters, False)
+                                        PTZ.PTZ.WriteLog(oCams.Item(i).strName, "AutoHome Call Preset-" & oCams.Item(i).strAutoHomeParameters, False)
                                     End If
-                                    oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters, False)
+                                    oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, oCams.Item(i).strAutoHomeParameters, False)
                                 Case PTZ.PTZConstants.PTZAUTOHOMEPATTERN
                                     If PTZ.PTZ.bLogAutoHome Then
-                                        PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome Run Pattern", False)
+                                        PTZ.PTZ.WriteLog(oCams.Item(i).strName, "AutoHome Run Pattern", False)
                                     End If
                                     oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZRUNPATTERN, "", False)
                                 Case PTZ.PTZConstants.PTZAUTOHOMEPATROL
-                                    strPatrolFilter = CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters
+                                    strPatrolFilter = oCams.Item(i).strAutoHomeParameters
                                     nIndex = oPatrols.FindPatrolByPatrolNameandCameraNumber(strPatrolFilter, i + 1)
                                     If nIndex > -1 Then
                                         Dim ptzPatrol As PTZ.PTZPatrol
                                         ptzPatrol = oPatrols(nIndex)
                                         If ptzPatrol.StartPatrol Then
                                             If PTZ.PTZ.bLogAutoHome Then
-                                                PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome-" & ptzPatrol.GetCommandDescriptionString(), False)
+                                                PTZ.PTZ.WriteLog(oCams.Item(i).strName, "AutoHome-" & ptzPatrol.GetCommandDescriptionString(), False)
                                             End If
                                             oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, ptzPatrol.GetCommandString(), False)
                                         End If
@@ -239,19 +239,19 @@ Public Class [Global]
                             oCams.Item(i).bHomed = True
                             oCams.Item(i).bCommand = False
 
-                        ElseIf CType(oCams.Item(i), PTZ.PTZCamera).bHomed Then
-                            Select Case CType(oCams.Item(i), PTZ.PTZCamera).nAutoHomeAction
+                        ElseIf oCams.Item(i).bHomed Then
+                            Select Case oCams.Item(i).nAutoHomeAction
                                 Case PTZ.PTZConstants.PTZAUTOHOMEPATROL
                                     'Find the patrol that contains the given camera number.
-                                    strPatrolFilter = CType(oCams.Item(i), PTZ.PTZCamera).strAutoHomeParameters
+                                    strPatrolFilter = oCams.Item(i).strAutoHomeParameters
                                     nIndex = oPatrols.FindPatrolByPatrolNameandCameraNumber(strPatrolFilter, i + 1)
                                     If nIndex > -1 Then
                                         Dim ptzPatrol As PTZ.PTZPatrol
                                         ptzPatrol = oPatrols(nIndex)
 
-                                        If ptzPatrol.UpdatePatrol(CType(oCams.Item(i), PTZ.PTZCamera).nIdleSecs) Then
+                                        If ptzPatrol.UpdatePatrol(oCams.Item(i).nIdleSecs) Then
                                             If PTZ.PTZ.bLogPatrolPresets Then
-                                                PTZ.PTZ.WriteLog(CType(oCams.Item(i), PTZ.PTZCamera).strName, "AutoHome-" & ptzPatrol.GetCommandDescriptionString(), False)
+                                                PTZ.PTZ.WriteLog(oCams.Item(i).strName, "AutoHome-" & ptzPatrol.GetCommandDescriptionString(), False)
                                             End If
                                             oCams.Item(i).SendCommand(PTZ.PTZConstants.PTZCALLPRESET, ptzPatrol.GetCommandString(), False)
                                         End If
