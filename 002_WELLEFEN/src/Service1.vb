@@ -67,7 +67,6 @@ Public Class Service1
     <WebMethod()> _
     Public Function GetPTZs(ByVal UserName As String, ByVal UserPassword As String) As TSSXMLPTZs
 
-        Dim boolGetRecords As Boolean = False
         Dim objXMLPTZs As New TSSXMLPTZs
         objXMLPTZs.strDateRequested = ""
         objXMLPTZs.strTimeRequested = ""
@@ -76,11 +75,8 @@ Public Class Service1
 
         If (objPTZs.Size > 0) Then
             ReDim objXMLPTZs.arrPTZs(objPTZs.Size - 1)
-            Dim objPTZ As PTZCamera
 
             For y = 0 To objPTZs.Size - 1
-                'get individual ptz
-                objPTZ = CType(objPTZs.Item(y), PTZCamera)
                 objXMLPTZs.arrPTZs(y) = New TSSXMLPTZ
 
                 objXMLPTZs.arrPTZs(y).nDeviceID = objPTZs.Item(y).strDeviceID
@@ -102,8 +98,6 @@ Public Class Service1
                 objXMLPTZs.arrPTZs(y).strPresets = objPTZs.Item(y).GetPresetStringFromPresets
                 objXMLPTZs.arrPTZs(y).strAux1 = "0"
                 objXMLPTZs.arrPTZs(y).strAux2 = "0"
-
-                objPTZ = Nothing
             Next y
 
             objXMLPTZs.nCount = objPTZs.Size
@@ -203,11 +197,8 @@ Public Class Service1
 
         If (boolGetRecords And objPTZUsers.Size > 0) Then
             ReDim objXMLPTZUsers.arrPTZUsers(objPTZUsers.Size - 1)
-            Dim objPTZUser As PTZUser
 
             For y = 0 To objPTZUsers.Size - 1
-                'get individual user
-                objPTZUser = CType(objPTZUsers.Item(y), PTZUser)
                 objXMLPTZUsers.arrPTZUsers(y) = New TSSXMLPTZUser
 
                 objXMLPTZUsers.arrPTZUsers(y).strUsername = objPTZUsers.Item(y).strUsername
@@ -216,8 +207,6 @@ Public Class Service1
                 objXMLPTZUsers.arrPTZUsers(y).strCameras = objPTZUsers.Item(y).strCameras
                 objXMLPTZUsers.arrPTZUsers(y).strAux1 = "0"
                 objXMLPTZUsers.arrPTZUsers(y).strAux2 = "0"
-
-                objPTZUser = Nothing
             Next y
 
             objXMLPTZUsers.nCount = objPTZUsers.Size
@@ -274,7 +263,6 @@ Public Class Service1
     <WebMethod()> _
     Public Function GetPTZPatrols(ByVal UserName As String, ByVal UserPassword As String) As TSSXMLPTZPatrols
 
-        Dim boolGetRecords As Boolean = False
         Dim objXMLPTZPatrols As New TSSXMLPTZPatrols
         objXMLPTZPatrols.strDateRequested = ""
         objXMLPTZPatrols.strTimeRequested = ""
@@ -283,11 +271,8 @@ Public Class Service1
 
         If (objPTZPatrols.Size > 0) Then
             ReDim objXMLPTZPatrols.arrPTZPatrols(objPTZPatrols.Size - 1)
-            Dim objPTZPatrol As PTZPatrol
 
             For y = 0 To objPTZPatrols.Size - 1
-                'get individual patrol
-                objPTZPatrol = CType(objPTZPatrols.Item(y), PTZPatrol)
                 objXMLPTZPatrols.arrPTZPatrols(y) = New TSSXMLPTZPatrol
 
                 objXMLPTZPatrols.arrPTZPatrols(y).strCamera = objPTZPatrols.Item(y).strCamera
@@ -314,8 +299,6 @@ Public Class Service1
                 objXMLPTZPatrols.arrPTZPatrols(y).strPresets = objPTZPatrols.Item(y).Write
                 objXMLPTZPatrols.arrPTZPatrols(y).strAux1 = "0"
                 objXMLPTZPatrols.arrPTZPatrols(y).strAux2 = "0"
-
-                objPTZPatrol = Nothing
             Next y
 
             objXMLPTZPatrols.nCount = objPTZPatrols.Size
