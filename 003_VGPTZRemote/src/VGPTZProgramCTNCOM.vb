@@ -6,8 +6,8 @@ Imports PTZ
 ''' </summary>
 Public Class VGPTZProgramCTNCOM
     Inherits System.Windows.Forms.Form
-    Dim helpfile As String = "VGPTZREMOTE.CHM"
-    Dim strHelpTopicID As String = "1110"
+    Dim helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+    Dim strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICPROGRAMCTNCOM
     Public objCams As PTZ.PTZCameras
     Public Caller As VGPTZRemote
     ''' <summary>
@@ -34,19 +34,19 @@ Public Class VGPTZProgramCTNCOM
     Private Sub btn_Up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Up.Click
         ' The cursor keys use codes 20 to 23 for up, down, left and right, each with an empty
         ' argument.
-        Caller.SendCommand(nCamera, 20, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZCURSORUP, "")
     End Sub
 
     Private Sub btn_Down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Down.Click
-        Caller.SendCommand(nCamera, 21, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZCURSORDOWN, "")
     End Sub
 
     Private Sub btn_Left_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Left.Click
-        Caller.SendCommand(nCamera, 22, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZCURSORLEFT, "")
     End Sub
 
     Private Sub btn_Right_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Right.Click
-        Caller.SendCommand(nCamera, 23, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZCURSORRIGHT, "")
     End Sub
 
     ''' <summary>
@@ -54,59 +54,59 @@ Public Class VGPTZProgramCTNCOM
     ''' are never sent.
     ''' </summary>
     Private Sub btn_Num1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num1.Click
-        Caller.SendCommand(nCamera, 28, "1")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "1")
     End Sub
 
     Private Sub btn_Num2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num2.Click
-        Caller.SendCommand(nCamera, 28, "2")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "2")
     End Sub
 
     Private Sub btn_Num3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num3.Click
-        Caller.SendCommand(nCamera, 28, "3")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "3")
     End Sub
 
     Private Sub btn_Num4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num4.Click
-        Caller.SendCommand(nCamera, 28, "4")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "4")
     End Sub
 
     Private Sub btn_Num5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num5.Click
-        Caller.SendCommand(nCamera, 28, "5")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "5")
     End Sub
 
     Private Sub btn_Num6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num6.Click
-        Caller.SendCommand(nCamera, 28, "6")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "6")
     End Sub
 
     Private Sub btn_Num7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num7.Click
-        Caller.SendCommand(nCamera, 28, "7")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "7")
     End Sub
 
     Private Sub btn_Num8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num8.Click
-        Caller.SendCommand(nCamera, 28, "8")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "8")
     End Sub
 
     Private Sub btn_Num9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num9.Click
-        Caller.SendCommand(nCamera, 28, "9")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "9")
     End Sub
 
     Private Sub btn_Escape_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Escape.Click
-        Caller.SendCommand(nCamera, 27, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZESCAPE, "")
     End Sub
 
     Private Sub btn_Num0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num0.Click
-        Caller.SendCommand(nCamera, 28, "0")
+        Caller.SendCommand(nCamera, PTZConstants.PTZALPHANUMERIC, "0")
     End Sub
 
     Private Sub btn_Enter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Enter.Click
-        Caller.SendCommand(nCamera, 26, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZENTER, "")
     End Sub
 
     Private Sub btn_SetPattern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Caller.SendCommand(nCamera, 12, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZSTARTPATTERN, "")
     End Sub
 
     Private Sub btn_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Menu.Click
-        Caller.SendCommand(nCamera, 24, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZMENUIN, "")
     End Sub
 
     Private Sub btn_Done_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Done.Click
@@ -115,7 +115,7 @@ Public Class VGPTZProgramCTNCOM
 
     Private Sub btn_Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stop.Click
         ' Stop sends code 0 with an empty argument.
-        Caller.SendCommand(nCamera, 0, "")
+        Caller.SendCommand(nCamera, PTZConstants.PTZSTOP, "")
     End Sub
 
     Private Sub btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Help.Click

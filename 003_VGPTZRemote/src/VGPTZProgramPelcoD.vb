@@ -7,8 +7,8 @@ Partial Public Class VGPTZProgramPelcoD
     ''' handler passes it straight to SendCommand.
     ''' </summary>
     Public nCamera As Integer = -1
-    Dim helpfile As String = "VGPTZREMOTE.CHM"
-    Dim strHelpTopicID As String = "1100"
+    Dim helpfile As String = PTZ.PTZConstants.PTZPROREMOTEHELPFILE
+    Dim strHelpTopicID As String = PTZ.PTZConstants.PTZPROREMOTEHELPTOPICPROGRAMPELCOD
 
     Public Sub New()
         MyBase.New()
@@ -27,77 +27,77 @@ Partial Public Class VGPTZProgramPelcoD
 
     Private Sub btn_Up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Up.Click
         ' Each click sends one command and nothing more.
-        Caller.SendCommand(nCamera, 20, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORUP, "")
     End Sub
 
     Private Sub btn_Down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Down.Click
-        Caller.SendCommand(nCamera, 21, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORDOWN, "")
     End Sub
 
     Private Sub btn_Left_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Left.Click
-        Caller.SendCommand(nCamera, 22, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORLEFT, "")
     End Sub
 
     Private Sub btn_Right_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Right.Click
-        Caller.SendCommand(nCamera, 23, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORRIGHT, "")
     End Sub
 
     Private Sub btn_Num1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num1.Click
         ' All ten digit buttons share command 28 and differ only in the digit text. Every other
         ' command passes an empty string.
-        Caller.SendCommand(nCamera, 28, "1")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "1")
     End Sub
 
     Private Sub btn_Num2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num2.Click
-        Caller.SendCommand(nCamera, 28, "2")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "2")
     End Sub
 
     Private Sub btn_Num3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num3.Click
-        Caller.SendCommand(nCamera, 28, "3")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "3")
     End Sub
 
     Private Sub btn_Num4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num4.Click
-        Caller.SendCommand(nCamera, 28, "4")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "4")
     End Sub
 
     Private Sub btn_Num5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num5.Click
-        Caller.SendCommand(nCamera, 28, "5")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "5")
     End Sub
 
     Private Sub btn_Num6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num6.Click
-        Caller.SendCommand(nCamera, 28, "6")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "6")
     End Sub
 
     Private Sub btn_Num7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num7.Click
-        Caller.SendCommand(nCamera, 28, "7")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "7")
     End Sub
 
     Private Sub btn_Num8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num8.Click
-        Caller.SendCommand(nCamera, 28, "8")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "8")
     End Sub
 
     Private Sub btn_Num9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num9.Click
-        Caller.SendCommand(nCamera, 28, "9")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "9")
     End Sub
 
     Private Sub btn_Escape_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Escape.Click
-        Caller.SendCommand(nCamera, 27, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZESCAPE, "")
     End Sub
 
     Private Sub btn_Num0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num0.Click
-        Caller.SendCommand(nCamera, 28, "0")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "0")
     End Sub
 
     Private Sub btn_Enter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Enter.Click
-        Caller.SendCommand(nCamera, 26, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZENTER, "")
     End Sub
 
     Private Sub btn_SetPreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Caller.SendCommand(nCamera, 16, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZSETPRESET, "")
     End Sub
 
     Private Sub btn_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Menu.Click
-        Caller.SendCommand(nCamera, 24, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZMENUIN, "")
     End Sub
 
     Private Sub btn_Done_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Done.Click
@@ -107,7 +107,7 @@ Partial Public Class VGPTZProgramPelcoD
     End Sub
 
     Private Sub btn_Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stop.Click
-        Caller.SendCommand(nCamera, 0, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZSTOP, "")
     End Sub
 
     Private Sub btn_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Help.Click

@@ -7,8 +7,8 @@ Imports VB = Microsoft.VisualBasic
 ''' </summary>
 Public Class VGPTZProgramPelcoP
 
-	Dim helpfile As String = "VGPTZREMOTE.CHM"
-	Dim strHelpTopicID As String = "1090"
+	Dim helpfile As String = PTZ.PTZConstants.PTZPROREMOTEHELPFILE
+	Dim strHelpTopicID As String = PTZ.PTZConstants.PTZPROREMOTEHELPTOPICPROGRAMPELCOP
 	''' <summary>
 	''' Overwritten from Caller when the form loads, so a value assigned before then is lost.
 	''' </summary>
@@ -42,25 +42,25 @@ Public Class VGPTZProgramPelcoP
     ''' Each movement button sends a single command per click. Only btn_Stop sends code 0.
     ''' </summary>
     Private Sub btn_Up_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Up.Click
-        Caller.SendCommand(nCamera, 20, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORUP, "")
     End Sub
 
 #End Region
 #Region "TILT DOWN BUTTON"
     Private Sub btn_Down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Down.Click
-        Caller.SendCommand(nCamera, 21, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORDOWN, "")
     End Sub
 
 #End Region
 #Region "PAN LEFT BUTTON"
     Private Sub btn_Left_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Left.Click
-        Caller.SendCommand(nCamera, 22, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORLEFT, "")
     End Sub
 
 #End Region
 #Region "PAN RIGHT BUTTON"
     Private Sub btn_Right_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Right.Click
-        Caller.SendCommand(nCamera, 23, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZCURSORRIGHT, "")
     End Sub
 
 #End Region
@@ -70,73 +70,73 @@ Public Class VGPTZProgramPelcoP
     ''' digit itself, "0" to "9".
     ''' </summary>
     Private Sub btn_Num1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num1.Click
-        Caller.SendCommand(nCamera, 28, "1")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "1")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 2"
     Private Sub btn_Num2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num2.Click
-        Caller.SendCommand(nCamera, 28, "2")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "2")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 3"
     Private Sub btn_Num3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num3.Click
-        Caller.SendCommand(nCamera, 28, "3")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "3")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 4"
     Private Sub btn_Num4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num4.Click
-        Caller.SendCommand(nCamera, 28, "4")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "4")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 5"
     Private Sub btn_Num5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num5.Click
-        Caller.SendCommand(nCamera, 28, "5")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "5")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 6"
     Private Sub btn_Num6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num6.Click
-        Caller.SendCommand(nCamera, 28, "6")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "6")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 7"
     Private Sub btn_Num7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num7.Click
-        Caller.SendCommand(nCamera, 28, "7")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "7")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 8"
     Private Sub btn_Num8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num8.Click
-        Caller.SendCommand(nCamera, 28, "8")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "8")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 9"
     Private Sub btn_Num9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num9.Click
-        Caller.SendCommand(nCamera, 28, "9")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "9")
     End Sub
 
 #End Region
 #Region "ESCAPE CHARACTER BUTTON"
     Private Sub btn_Escape_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Escape.Click
-        Caller.SendCommand(nCamera, 27, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZESCAPE, "")
     End Sub
 
 #End Region
 #Region "KEYPAD BUTTON 0"
     Private Sub btn_Num0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Num0.Click
-        Caller.SendCommand(nCamera, 28, "0")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZALPHANUMERIC, "0")
     End Sub
 
 #End Region
 #Region "ENTER CHAR BUTTON"
     Private Sub btn_Enter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Enter.Click
-        Caller.SendCommand(nCamera, 26, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZENTER, "")
     End Sub
 
 #End Region
@@ -148,7 +148,7 @@ Public Class VGPTZProgramPelcoP
 	' /// <param name="sender">the sender object</param>
 	' /// <param name="e">the event arguments</param>
 	Private Sub btn_SetPreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Caller.SendCommand(nCamera, 16, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZSETPRESET, "")
     End Sub
 
 	' /// <summary>
@@ -157,7 +157,7 @@ Public Class VGPTZProgramPelcoP
 	' /// <param name="sender">the sender object</param>
 	' /// <param name="e">the event arguments</param>
 	Private Sub btn_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Menu.Click
-        Caller.SendCommand(nCamera, 24, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZMENUIN, "")
     End Sub
 
 	' /// <summary>
@@ -180,7 +180,7 @@ Public Class VGPTZProgramPelcoP
 	' /// <param name="e">the event arguments</param>
 	Private Sub btn_Stop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stop.Click
 
-        Caller.SendCommand(nCamera, 0, "")
+        Caller.SendCommand(nCamera, PTZ.PTZConstants.PTZSTOP, "")
 
     End Sub
 
