@@ -1,7 +1,7 @@
 Public Class VGPTZUsers
 
-	Private helpfile As String = "VGPTZREMOTE.CHM"
-	Private strHelpTopicID As String = "1030"
+	Private helpfile As String = PTZ.PTZConstants.PTZPROREMOTEHELPFILE
+	Private strHelpTopicID As String = PTZ.PTZConstants.PTZPROREMOTEHELPTOPICUSERS
 
     Public Sub New()
         MyBase.New()
@@ -58,9 +58,7 @@ Public Class VGPTZUsers
 
         objUsers.ReInit(0)
         Dim objNewUser As PTZ.PTZUser
-        Dim nCnt As Integer = 0
         Dim i As Integer
-        nCnt = objUserList.Count
         For i = 0 To (objUserList.Count - 1)
             objNewUser = New PTZ.PTZUser
             objNewUser.strUsername = objUserList.PTZUsers(i).Username
@@ -74,7 +72,7 @@ Public Class VGPTZUsers
 
     'Set Users on Server
     Private Function SetPTZUsers() As Boolean
-        Dim objPTZSvc As New com.garranix.VGPTZService()
+        Dim objPTZSvc As com.garranix.VGPTZService
         Dim objUserList As New com.garranix.TSSXMLPTZUsers()
         Dim rc As Boolean
         Dim i As Integer
@@ -113,7 +111,7 @@ Public Class VGPTZUsers
     ' Save Single User to GarraNix Server
     Private Function SetPTZUser() As Boolean
         If (nUser = -1) Then Return False
-        Dim objPTZSvc As New com.garranix.VGPTZService()
+        Dim objPTZSvc As com.garranix.VGPTZService
         Dim objPTZUser As New com.garranix.TSSXMLPTZUser()
         Dim rc As Boolean
         Dim objUser As PTZ.PTZUser = objUsers.Item(nUser)
@@ -187,7 +185,7 @@ Public Class VGPTZUsers
         ' check to ensure that there if at least one other user with admin privileges
         Dim bOtherAdmin As Boolean = False
         For i As Integer = 0 To objUsers.Size() - 1
-            If i <> nIndex And InStr(objUsers.Item(i).strPrivileges, 3) > 0 Then bOtherAdmin = True
+            If i <> nIndex And InStr(objUsers.Item(i).strPrivileges, PTZ.PTZConstants.PTZPRVEDITUSERS) > 0 Then bOtherAdmin = True
         Next
         If (lb_Users.Items.Count = 1) Or Not bOtherAdmin Then
             System.Windows.Forms.MessageBox.Show("Cannot delete All Users. Single User must have Administrative Privileges.", "Delete Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
@@ -198,12 +196,12 @@ Public Class VGPTZUsers
         Dim strCaption As String = "Confirm Delete User"
 
         ' Display the MessageBox and get the result code.
-        Dim SaveMsg As DialogResult = _
+        Dim DeleteMsg As DialogResult = _
             MessageBox.Show(strMsg, strCaption, _
             MessageBoxButtons.YesNo, _
             MessageBoxIcon.Question)
         ' If the result is Ok then delete
-        If SaveMsg = System.Windows.Forms.DialogResult.No Then
+        If DeleteMsg = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         Else
             If (objUsers.RemoveUser(nIndex)) Then
@@ -270,25 +268,25 @@ Public Class VGPTZUsers
             If (Len(strPrivileges) > 0) Then
                 strPrivileges = strPrivileges & ","
             End If
-            strPrivileges = strPrivileges & 1
+            strPrivileges = strPrivileges & PTZ.PTZConstants.PTZPRVADDCAMERA
         End If
         If (chk_OperateCamera.Checked) Then
             If (Len(strPrivileges) > 0) Then
                 strPrivileges = strPrivileges & ","
             End If
-            strPrivileges = strPrivileges & 2
+            strPrivileges = strPrivileges & PTZ.PTZConstants.PTZPRVOPERATECAMERA
         End If
         If (chk_EditUsers.Checked) Then
             If (Len(strPrivileges) > 0) Then
                 strPrivileges = strPrivileges & ","
             End If
-            strPrivileges = strPrivileges & 3
+            strPrivileges = strPrivileges & PTZ.PTZConstants.PTZPRVEDITUSERS
         End If
         If (chk_EditSettings.Checked) Then
             If (Len(strPrivileges) > 0) Then
                 strPrivileges = strPrivileges & ","
             End If
-            strPrivileges = strPrivileges & 4
+            strPrivileges = strPrivileges & PTZ.PTZConstants.PTZPRVCOMSETTINGS
         End If
         Return (strPrivileges)
     End Function
@@ -300,22 +298,22 @@ Public Class VGPTZUsers
     '           3   EditUsers
     '           4   EditSettings(AccessServer)
     Private Function SetPrivilegesControls(ByVal strPrivileges As String) As String
-        If (InStr(strPrivileges, 1) > 0) Then
+        If (InStr(strPrivileges, PTZ.PTZConstants.PTZPRVADDCAMERA) > 0) Then
             chk_AddCamera.Checked = True
         Else
             chk_AddCamera.Checked = False
         End If
-        If (InStr(strPrivileges, 2) > 0) Then
+        If (InStr(strPrivileges, PTZ.PTZConstants.PTZPRVOPERATECAMERA) > 0) Then
             chk_OperateCamera.Checked = True
         Else
             chk_OperateCamera.Checked = False
         End If
-        If (InStr(strPrivileges, 3) > 0) Then
+        If (InStr(strPrivileges, PTZ.PTZConstants.PTZPRVEDITUSERS) > 0) Then
             chk_EditUsers.Checked = True
         Else
             chk_EditUsers.Checked = False
         End If
-        If (InStr(strPrivileges, 4) > 0) Then
+        If (InStr(strPrivileges, PTZ.PTZConstants.PTZPRVCOMSETTINGS) > 0) Then
             chk_EditSettings.Checked = True
         Else
             chk_EditSettings.Checked = False
