@@ -1,8 +1,8 @@
 Imports PTZ
 
 Public Class VGPTZAutoHome
-    Dim helpfile As String = "VGPTZREMOTE.CHM"
-    Dim strHelpTopicID As String = "1080"
+    Dim helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+    Dim strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICAUTOHOME
 
     Public Caller As VGPTZRemote
     Public objCam As PTZCamera
@@ -62,8 +62,8 @@ Public Class VGPTZAutoHome
                 Me.rb_GoPreset.Checked = True
                 'SELECT PRESETNAME IN COMBO BOX BASED ON INFO IN AUTO HOME PARAMETERS.
                 For i = 0 To Me.dm_Presets.Items.Count - 1
-                    Dim objPreset2 As PTZPreset = Me.dm_Presets.Items.Item(i)
-                    If objPreset2.strPreset = Me.objCam.strAutoHomeParameters Then
+                    Dim objListedPreset As PTZPreset = Me.dm_Presets.Items.Item(i)
+                    If objListedPreset.strPreset = Me.objCam.strAutoHomeParameters Then
                         Me.dm_Presets.SelectedIndex = i
                         Exit For
                     End If
@@ -98,10 +98,10 @@ Public Class VGPTZAutoHome
         Dim i As Integer
 
         If Me.dm_Patrols.Items.Count > 0 Then
-            Dim objPatrol2 As PTZPatrol
+            Dim objListedPatrol As PTZPatrol
             For i = 0 To Me.dm_Patrols.Items.Count - 1
-                objPatrol2 = Me.dm_Patrols.Items.Item(i)
-                If StrComp(objPatrol2.strName, strParm) = 0 Then
+                objListedPatrol = Me.dm_Patrols.Items.Item(i)
+                If StrComp(objListedPatrol.strName, strParm) = 0 Then
                     HasPatrolName = True
                     Exit For
                 End If

@@ -1,8 +1,8 @@
 Imports PTZ
 
 Partial Public Class VGPTZEditPatrol
-    Private helpfile As String = "VGPTZREMOTE.CHM"
-    Private strHelpTopicID As String = "1140"
+    Private helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+    Private strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICEDITPATROLSCHEDULE
 
     Public Caller As VGPTZPatrols
     ''' <summary>

@@ -4,8 +4,8 @@ Public Class VGPTZPatrolOrder
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
-	Private helpfile As String = "VGPTZREMOTE.CHM"
-	Private strHelpTopicID As String = "1050"
+	Private helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+	Private strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICPRESETORDER
 
 	Public objCams As PTZCameras	        'Camera objects
 	Public objPatrols As PTZPatrols         'Patrols
@@ -37,7 +37,6 @@ Public Class VGPTZPatrolOrder
 			Dim objPatrol As PTZPatrol	= objPatrols.Item(nPatrol)
             nPreset = lb_Presets.SelectedIndex
 			If nPreset>-1 Then
-				Dim objCam As PTZCamera = objCams.Item(nCamera)
 				Dim bIsPreset As Boolean = False
 				' The selected name must be in this patrol (case-sensitive) before it is looked up
 				' and moved.
@@ -56,9 +55,9 @@ Public Class VGPTZPatrolOrder
 							' Remove, then insert one slot earlier. Example: [A,B,C], moving C (2)
 							' gives [A,B], then [A,C,B].
 							objPatrol.arrPresets.RemoveAt(nPresetIndex)
-							Dim lstrInsertPresetArray As ArrayList = new ArrayList()
-                            lstrInsertPresetArray.Add(pTmpPreset)
-							objPatrol.arrPresets.InsertRange(nPresetIndex - 1, lstrInsertPresetArray)
+							Dim arrInsertPresets As ArrayList = new ArrayList()
+                            arrInsertPresets.Add(pTmpPreset)
+							objPatrol.arrPresets.InsertRange(nPresetIndex - 1, arrInsertPresets)
 							nPreset = nPreset - 1
 						End If
 					End If
@@ -73,7 +72,6 @@ Public Class VGPTZPatrolOrder
 			Dim objPatrol As PTZPatrol= objPatrols.Item(nPatrol)
             nPreset = lb_Presets.SelectedIndex
 			If nPreset>-1 Then
-				Dim objCam As PTZCamera = objCams.Item(nCamera)
 				Dim bIsPreset As Boolean = False
 				For i As Integer = 0 To objPatrol.arrPresets.Count - 1
 					If (StrComp(lb_Presets.Items(nPreset), DirectCast(objPatrol.arrPresets(i), PTZPreset).strName, CompareMethod.Binary) = 0) Then
@@ -90,9 +88,9 @@ Public Class VGPTZPatrolOrder
 							' Example: [A,B,C], moving A (0) gives [B,C], then inserting at 1
 							' gives [B,A,C].
 							objPatrol.arrPresets.RemoveAt(nPresetIndex)
-							Dim lstrInsertPresetArray As ArrayList = new ArrayList()
-                            lstrInsertPresetArray.Add(pTmpPreset)
-							objPatrol.arrPresets.InsertRange(nPresetIndex + 1, lstrInsertPresetArray)
+							Dim arrInsertPresets As ArrayList = new ArrayList()
+                            arrInsertPresets.Add(pTmpPreset)
+							objPatrol.arrPresets.InsertRange(nPresetIndex + 1, arrInsertPresets)
 							nPreset = nPreset + 1
 						End If
 					End If
@@ -116,14 +114,14 @@ Public Class VGPTZPatrolOrder
 
 			Dim objPatrol As PTZPatrol = objPatrols.Item(nPatrol)
 			Dim nPresetIndex As Integer = -1
-			Dim bBadPatrols As Boolean = False
-			Do While Not bBadPatrols
-				bBadPatrols = True
+			Dim bAllValid As Boolean = False
+			Do While Not bAllValid
+				bAllValid = True
 				For x = 0 To objPatrol.arrPresets.Count - 1
 					nPresetIndex = objCams.Item(nCamera).FindPresetbyPresetName(DirectCast(objPatrol.arrPresets(x), PTZPreset).strName)
 					If nPresetIndex = -1 Then
 					    objPatrol.arrPresets.RemoveAt(x)
-                        bBadPatrols = False
+                        bAllValid = False
                         Exit For
                     End If
                 Next

@@ -1,8 +1,8 @@
 Imports PTZ
 Public Class VGPTZPatrols
     Inherits System.Windows.Forms.Form
-    Private helpfile As String = "VGPTZREMOTE.CHM"
-    Private strHelpTopicID As String = "1040"
+    Private helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+    Private strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICPATROLS
     Public objCams As PTZCameras
     Public objPatrols As PTZPatrols
     Public Caller As VGPTZRemote
@@ -52,7 +52,6 @@ Public Class VGPTZPatrols
         ' camera.
         objPatrols.ReInit(0)
         Dim i As Integer
-        Dim N As Integer = objPTZPatrols.Count
         For i = 0 To objPTZPatrols.Count - 1
             Dim objPatrol As New PTZPatrol
             objPatrol.strCamera = objPTZPatrols.PTZPatrols(i).Camera
@@ -82,7 +81,6 @@ Public Class VGPTZPatrols
     End Function
     Private Function SetPTZPatrols() As Boolean
         Dim objSvc As Global.VGPTZRemote.com.garranix.VGPTZService
-        objSvc = New Global.VGPTZRemote.com.garranix.VGPTZService
         Dim objPTZPatrols As Global.VGPTZRemote.com.garranix.TSSXMLPTZPatrols
         Dim fResult As Boolean
         objPTZPatrols = New Global.VGPTZRemote.com.garranix.TSSXMLPTZPatrols
@@ -135,7 +133,6 @@ Public Class VGPTZPatrols
         If nPatrol = -1 Then Return False
         Dim objSvc As Global.VGPTZRemote.com.garranix.VGPTZService
         Dim objPTZPatrol As Global.VGPTZRemote.com.garranix.TSSXMLPTZPatrol
-        objSvc = New Global.VGPTZRemote.com.garranix.VGPTZService
         objPTZPatrol = New Global.VGPTZRemote.com.garranix.TSSXMLPTZPatrol
         Dim objPatrol As PTZPatrol = objPatrols(nPatrol)
         objPTZPatrol.Camera = objPatrol.strCamera
@@ -188,13 +185,12 @@ Public Class VGPTZPatrols
             MessageBox.Show("Patrol Name already exists", "Patrol Name Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        Dim nIndex As Integer = -1
         Dim objPatrol As New PTZPatrol
         objPatrol.strCamera = CStr(nCamera + 1)
         objPatrol.strName = Trim(txt_Name.Text)
         objPatrol.strDescription = Trim(txt_Description.Text)
         ' The new patrol starts with no presets. Presets are added through Modify Patrol.
-        nIndex = objPatrols.AddPatrol(objPatrol)
+        objPatrols.AddPatrol(objPatrol)
         UpdateControls()
     End Sub
 
@@ -345,7 +341,6 @@ Public Class VGPTZPatrols
         End If
         DoUpdateCurrentPatrol()
         If nPatrol > -1 Then
-            Dim objPatrol As PTZPatrol = objPatrols(nPatrol)
             Dim nIndex As Integer = FindLBPatrolByPatrolname(strName)
             If nIndex > -1 Then
                 lb_Patrols.SuspendLayout()
@@ -383,10 +378,9 @@ Public Class VGPTZPatrols
                         ' Newly checked presets go on the end with the values 5 and "100", so the
                         ' order and dwell of presets already in the patrol are kept.
                         If nIX > -1 Then objPatrol.arrPresets.Add(New PTZPreset(CType(objCam.arrPresets(nIX), PTZPreset).strName, _
-                        CType(objCam.arrPresets(nIX), PTZPreset).strPreset, CStr(5), "100"))
+                        CType(objCam.arrPresets(nIX), PTZPreset).strPreset, "5", "100"))
                     End If
                 Else
-                    Dim objCam As PTZCamera = objCams(nCamera)
                     Dim objPreset As LBItem = chklb_Presets.Items(nCBIndex)
                     Dim fFound As Boolean = False
                     Dim i As Integer
@@ -447,12 +441,12 @@ Public Class VGPTZPatrols
 
     Private Sub btn_SetOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_SetOrder.Click
         If chklb_Presets.Items.Count > 0 Then
-            Dim vgptz As New VGPTZPatrolOrder()
-            vgptz.Caller = Me
-            vgptz.nCamera = nCamera
-            vgptz.nPatrol = nPatrol
-            vgptz.ShowDialog()
-            vgptz.Dispose()
+            Dim dlgPatrolOrder As New VGPTZPatrolOrder()
+            dlgPatrolOrder.Caller = Me
+            dlgPatrolOrder.nCamera = nCamera
+            dlgPatrolOrder.nPatrol = nPatrol
+            dlgPatrolOrder.ShowDialog()
+            dlgPatrolOrder.Dispose()
             ' The order dialog can reorder the patrol's presets, so the old selection is dropped.
             nPreset = -1
             UpdateSelections()
@@ -466,15 +460,15 @@ Public Class VGPTZPatrols
 
     Private Sub btn_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Edit.Click
         If nPatrol = -1 Then Exit Sub
-        Dim vgptz As New VGPTZEditPatrol()
-        vgptz.Caller = Me
-        vgptz.nCamera = nCamera
-        vgptz.nPatrol = nPatrol
+        Dim dlgEditPatrol As New VGPTZEditPatrol()
+        dlgEditPatrol.Caller = Me
+        dlgEditPatrol.nCamera = nCamera
+        dlgEditPatrol.nPatrol = nPatrol
         ' The dialog gets the patrol object itself, and UpdateSelections then reloads the fields
         ' from it.
-        vgptz.oPatrol = objPatrols(nPatrol)
-        vgptz.ShowDialog()
-        vgptz.Dispose()
+        dlgEditPatrol.oPatrol = objPatrols(nPatrol)
+        dlgEditPatrol.ShowDialog()
+        dlgEditPatrol.Dispose()
         UpdateSelections()
     End Sub
 
