@@ -72,21 +72,21 @@ Public Class PTZRemote_Settings
         Try
             settings_fs = New FileStream(objRem.strOptionsFileName, FileMode.Open)
             Dim serializer As New XmlSerializer(GetType(PTZRemoteSettings))
-            Dim senderSettings As PTZRemoteSettings = CType(serializer.Deserialize(settings_fs), PTZRemoteSettings)
+            Dim objSettings As PTZRemoteSettings = CType(serializer.Deserialize(settings_fs), PTZRemoteSettings)
 
             With objRem
-                .strIPAddress = senderSettings.IPAddress
-                .strPortNumber = senderSettings.PortNumber
-                VGPTZRemote.bAlwaysOnTop = senderSettings.AlwaysOnTop
-                .bAutoLogin = senderSettings.AutoLogin
-                .strAutoLoginUsername = senderSettings.AutoLoginUsername
-                .strAutoLoginPassword = senderSettings.AutoLoginPassword
+                .strIPAddress = objSettings.IPAddress
+                .strPortNumber = objSettings.PortNumber
+                VGPTZRemote.bAlwaysOnTop = objSettings.AlwaysOnTop
+                .bAutoLogin = objSettings.AutoLogin
+                .strAutoLoginUsername = objSettings.AutoLoginUsername
+                .strAutoLoginPassword = objSettings.AutoLoginPassword
                 .arrServers.Clear()
                 Dim s As ServerSetting
                 Dim server As PTZ.PTZServer
 
-                For i As Integer = 0 To senderSettings.Servers.Count - 1
-                    s = CType(senderSettings.Servers.Item(i), ServerSetting)
+                For i As Integer = 0 To objSettings.Servers.Count - 1
+                    s = CType(objSettings.Servers.Item(i), ServerSetting)
                     server = New PTZ.PTZServer
                     server.SetServer(s.Name, s.Description, s.IPAddress, s.PortNumber, s.IsDefault)
                     server.SetAutoLogin(s.AutoLogin, s.AutoLoginUsername, s.AutoLoginPassword)

@@ -2,8 +2,8 @@ Imports PTZ
 
 Partial Public Class VGPTZLogin
 
-    Dim helpfile As String = "VGPTZREMOTE.CHM"
-    Dim strHelpTopicID As String = "1150"
+    Dim helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+    Dim strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICSERVERLOGIN
 
 
     Public Caller As VGPTZRemote

@@ -21,8 +21,8 @@ Public Class VGPTZRemoteSettings
 	''' Must be set before the form is shown, because OnLoad reads every field from it.
 	''' </summary>
 	Public Caller As VGPTZRemote
-	Private helpfile As String = "VGPTZREMOTE.CHM"
-	Private strHelpTopicID As String = "1020"
+	Private helpfile As String = PTZConstants.PTZPROREMOTEHELPFILE
+	Private strHelpTopicID As String = PTZConstants.PTZPROREMOTEHELPTOPICSERVERSETTINGS
 	''' <summary>
 	''' Only used to build the city list; the other handlers each create their own instance.
 	''' </summary>
