@@ -227,12 +227,12 @@ namespace ASPSlider
 			// Every script name carries ClientID so that several sliders on one page keep separate
 			// state and functions.
 			string divmouseOverFnName = "divMouseOver" + this.ClientID;
-			string mouseMoveFnName = "toggleMouseFlag" + this.ClientID;
-			string mousePositioFlag = "oldmousepos" + this.ClientID;
+			string toggleMouseFnName = "toggleMouseFlag" + this.ClientID;
+			string oldMousePosVarName = "oldmousepos" + this.ClientID;
 
 			sb.Append("<script>");
 			sb.Append("var mouseDown" + this.ClientID+" =false;");
-			sb.Append("var "+mousePositioFlag +"=0;"); 
+			sb.Append("var "+oldMousePosVarName +"=0;"); 
 
 
 			sb.Append("function " + divmouseOverFnName + "()");
@@ -251,20 +251,20 @@ namespace ASPSlider
 			// The thumb moves only while dragging is toggled on and the pointer lies between the
 			// base's left edge plus half the cursor and its right edge.
 			sb.Append("if(mouseDown" + this.ClientID+"==true && ( (baseLeft+cursorOffest) <= event.x)&& (event.x <= (baseRight)) )");
-			sb.Append("{var diff = Math.abs(event.x-" + mousePositioFlag + ");");
-			sb.Append("if(event.x>=" + mousePositioFlag + ") ");
+			sb.Append("{var diff = Math.abs(event.x-" + oldMousePosVarName + ");");
+			sb.Append("if(event.x>=" + oldMousePosVarName + ") ");
 			sb.Append("document.getElementById('" + imgSlider.ClientID + "').style.posLeft=event.x-cursorOffest ;");
 			sb.Append("else ");
-			sb.Append("if(event.x<"  + mousePositioFlag + ") ");
+			sb.Append("if(event.x<"  + oldMousePosVarName + ") ");
 			sb.Append("document.getElementById('" + imgSlider.ClientID + "').style.posLeft=document.getElementById('" + imgSlider.ClientID + "').style.posLeft-diff;");
 
 			sb.Append("if(parseInt(document.getElementById('" + imgSlider.ClientID + "').style.posLeft)<baseLeft)");
 			sb.Append("{document.getElementById('" + imgSlider.ClientID + "').style.posLeft=baseLeft;");		
 			// If the thumb passed the left edge, it is clamped there and the last pointer position
 			// is reset to match.
-			sb.Append(""+mousePositioFlag + "=baseLeft;}");
+			sb.Append(""+oldMousePosVarName + "=baseLeft;}");
 			sb.Append("else ");
-			sb.Append(""+mousePositioFlag + "=event.x;");
+			sb.Append(""+oldMousePosVarName + "=event.x;");
 
 
 
@@ -284,14 +284,14 @@ namespace ASPSlider
 					+"eval(\"" + callbackFnName + "(document.getElementById('" + TextBox1.ClientID + "').value)\");"
 					+"}");
 
-			sb.Append("function " + mouseMoveFnName + "()");
+			sb.Append("function " + toggleMouseFnName + "()");
 			// A click toggles dragging, so the first click starts it and the next stops it.
 			sb.Append("{mouseDown" + this.ClientID +"=!mouseDown" + this.ClientID +";}");
 
 			sb.Append("</script>");
 			tdSliderImg.Attributes["onmousemove"] = divmouseOverFnName + "()";
 			tblMain.Attributes["onmousemove"] = divmouseOverFnName + "()";
-			tblMain.Attributes["onclick"] = mouseMoveFnName + "()";
+			tblMain.Attributes["onclick"] = toggleMouseFnName + "()";
 
 
 			Literal1.Text = sb.ToString();
