@@ -221,7 +221,7 @@ Public Class VGPTZPatrols
     ''' <summary>
     ''' Only reports whether the name is present; no list item is removed.
     ''' </summary>
-    Private Function DeleteLBPatrolByPatrolname(ByVal strName As String) As Boolean
+    Private Function HasLBPatrolByPatrolname(ByVal strName As String) As Boolean
         Dim i As Integer = 0
         For i = 0 To lb_Patrols.Items.Count - 1
             If StrComp(lb_Patrols.Items(i), strName) = 0 Then Return True

@@ -223,7 +223,7 @@ Public Class VGPTZUsers
 
     ' Find the Name of a User in the List of Users by Name
     ' Returns false if User name not found
-    Private Function DeleteLBUserByUsername(ByVal strName As String) As Boolean
+    Private Function HasLBUserByUsername(ByVal strName As String) As Boolean
         Dim i As Integer = 0
         For i = 0 To (lb_Users.Items.Count - 1)
             If (StrComp(lb_Users.Items.Item(i), strName) = 0) Then
